@@ -1,0 +1,39 @@
+-- The schema of modComunicacion and the rows the program needs to start (MariaDB).
+-- Loading it again keeps the data: tables and rows that are there stay.
+
+CREATE TABLE IF NOT EXISTS entidad (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  apellido VARCHAR(100) NOT NULL DEFAULT '',
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  telefonos VARCHAR(100) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS sucursal (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(60) NOT NULL,
+  nro INT NOT NULL DEFAULT 0,
+  entidad_id INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS usuario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  usuario VARCHAR(30) NOT NULL,
+  clave VARCHAR(60) NOT NULL DEFAULT '',
+  entidad_id INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS comunicacion_estado (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(45) NOT NULL,
+  descripcion VARCHAR(200) NOT NULL DEFAULT '',
+  cerrar TINYINT(1) NOT NULL DEFAULT 0,
+  baja DATETIME NULL,
+  precargada_sistema TINYINT(1) NOT NULL DEFAULT 0
+);
+
+INSERT IGNORE INTO entidad (id, apellido, nombre, telefonos) VALUES (1, 'ADMINISTRADOR', 'SISTEMA', '');
+INSERT IGNORE INTO sucursal (id, nombre, nro, entidad_id) VALUES (1, 'CASA CENTRAL', 1, 1);
+INSERT IGNORE INTO usuario (id, usuario, clave, entidad_id) VALUES (1, 'admin', 'admin', 1);
+INSERT IGNORE INTO comunicacion_estado (id, nombre, descripcion, cerrar, precargada_sistema) VALUES
+  (1, 'INICIADA', 'COMUNICACION INICIADA', 0, 1),
+  (2, 'FINALIZADA', 'COMUNICACION FINALIZADA', 1, 1);

@@ -1,0 +1,29 @@
+Imports modEntities
+
+''' <summary>
+''' The program's start: modComunicacion.exe FormName [entidad_id]. The session comes from the
+''' settings; the named screen gets it when its constructor takes one.
+''' </summary>
+Public Module Inicio
+    Public Sub Main(args As String())
+        IniciarSesion()
+        Application.EnableVisualStyles()
+        Application.Run(CrearFormulario(args))
+    End Sub
+
+    Public Sub IniciarSesion()
+        With ClsVariablesSesion.Instancia
+            .CadenaConexion = My.Settings.Conexion
+            .Usuario = usuario.FillList(.getConn).Find(Function(u) u.id = My.Settings.UsuarioId)
+            .Sucursal = sucursal.FillList(.getConn).Find(Function(s) s.id = My.Settings.SucursalId)
+        End With
+    End Sub
+
+    Public Function CrearFormulario(args As String()) As Form
+        Dim tipo = GetType(Inicio).Assembly.GetType("modComunicacion." & args(0), True, True)
+        If tipo.GetConstructor({GetType(ClsVariablesSesion)}) IsNot Nothing Then
+            Return Activator.CreateInstance(tipo, ClsVariablesSesion.Instancia)
+        End If
+        Return Activator.CreateInstance(tipo)
+    End Function
+End Module
