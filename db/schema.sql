@@ -31,9 +31,54 @@ CREATE TABLE IF NOT EXISTS comunicacion_estado (
   precargada_sistema TINYINT(1) NOT NULL DEFAULT 0
 );
 
+CREATE TABLE IF NOT EXISTS rol (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(45) NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS usuario_rol (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  usuario_id INT NOT NULL,
+  rol_id INT NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS comunicacion_cat (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descripcion VARCHAR(100) NOT NULL,
+  pertenece VARCHAR(45) NOT NULL DEFAULT '',
+  baja DATETIME NULL,
+  usa_grupos TINYINT(1) NOT NULL DEFAULT 0,
+  precargada_sistema TINYINT(1) NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS motivo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descripcion VARCHAR(100) NOT NULL,
+  motivo_padre_id INT NOT NULL DEFAULT 0,
+  pertenece VARCHAR(45) NOT NULL DEFAULT '',
+  comunicacion_cat_id INT NOT NULL DEFAULT 0,
+  descripcion_dialogo VARCHAR(150) NOT NULL DEFAULT '',
+  orden INT NOT NULL DEFAULT 0,
+  grupo VARCHAR(45) NOT NULL DEFAULT '',
+  emerge_dialogo TINYINT(1) NOT NULL DEFAULT 0,
+  baja DATETIME NULL,
+  precargada_sistema TINYINT(1) NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS cliente (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  apellido VARCHAR(100) NOT NULL DEFAULT '',
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  nro_documento VARCHAR(20) NOT NULL DEFAULT '',
+  fecha_nacimiento DATE NULL,
+  fecha_casamiento DATE NULL,
+  profesion_id INT NOT NULL DEFAULT 0
+);
+
 INSERT IGNORE INTO entidad (id, apellido, nombre, telefonos) VALUES (1, 'ADMINISTRADOR', 'SISTEMA', '');
 INSERT IGNORE INTO sucursal (id, nombre, nro, entidad_id) VALUES (1, 'CASA CENTRAL', 1, 1);
 INSERT IGNORE INTO usuario (id, usuario, clave, entidad_id) VALUES (1, 'admin', 'admin', 1);
 INSERT IGNORE INTO comunicacion_estado (id, nombre, descripcion, cerrar, precargada_sistema) VALUES
   (1, 'INICIADA', 'COMUNICACION INICIADA', 0, 1),
   (2, 'FINALIZADA', 'COMUNICACION FINALIZADA', 1, 1);
+INSERT IGNORE INTO motivo (id, descripcion, pertenece, precargada_sistema) VALUES (1, 'TAREA INICIADA', 'CLIENTE', 1);

@@ -37,6 +37,11 @@ Public MustInherit Class dbENTIDAD(Of T As {dbENTIDAD(Of T), New})
         Return FillListBySql("SELECT * FROM " & GetType(T).Name, conn)
     End Function
 
+    ''' <summary>The rows whose column holds the value.</summary>
+    Protected Shared Function FillListBy(columna As String, valor As Object, conn As MySqlConnection) As List(Of T)
+        Return FillListBySql("SELECT * FROM " & GetType(T).Name & " WHERE " & columna & " = @p0", conn, valor)
+    End Function
+
     ''' <summary>Rows of a query, each mapped to a new T; the values fill @p0, @p1, …</summary>
     Protected Shared Function FillListBySql(sql As String, conn As MySqlConnection, ParamArray valores() As Object) As List(Of T)
         Dim lst As New List(Of T)

@@ -1,0 +1,4 @@
+Public Class rol
+    Inherits dbENTIDAD(Of rol)
+    Public Property nombre As String = ""
+End Class

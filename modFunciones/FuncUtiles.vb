@@ -1,0 +1,3 @@
+''' <summary>Small helpers the screens share.</summary>
+Public Module FuncUtiles
+End Module
