@@ -75,6 +75,38 @@ CREATE TABLE IF NOT EXISTS cliente (
   profesion_id INT NOT NULL DEFAULT 0
 );
 
+CREATE TABLE IF NOT EXISTS pregunta (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  pregunta VARCHAR(200) NOT NULL DEFAULT '',
+  tipo VARCHAR(20) NOT NULL DEFAULT '',
+  observacion TINYINT(1) NOT NULL DEFAULT 0,
+  baja TINYINT(1) NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS encuesta (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  descripcion VARCHAR(255) NOT NULL DEFAULT '',
+  inicio DATE NULL,
+  fin DATE NULL
+);
+
+CREATE TABLE IF NOT EXISTS encuesta_pregunta (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  encuesta_id INT NOT NULL,
+  pregunta_id INT NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS encuesta_respuesta (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  encuesta_id INT NOT NULL,
+  pregunta_id INT NOT NULL,
+  entidad_id INT NOT NULL,
+  valor VARCHAR(255) NOT NULL DEFAULT '',
+  observacion VARCHAR(255) NOT NULL DEFAULT '',
+  fechahora DATETIME NULL
+);
+
 INSERT IGNORE INTO entidad (id, apellido, nombre, telefonos) VALUES (1, 'ADMINISTRADOR', 'SISTEMA', '');
 INSERT IGNORE INTO sucursal (id, nombre, nro, entidad_id) VALUES (1, 'CASA CENTRAL', 1, 1);
 INSERT IGNORE INTO usuario (id, usuario, clave, entidad_id) VALUES (1, 'admin', 'admin', 1);

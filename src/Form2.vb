@@ -30,6 +30,7 @@ Public Class Form2
         InitializeComponent()
         ClsVariablesSesion.Instancia = ClsVarS
         Cls.Entidad = Enti
+        Cls.EncuestaRespuesta.Entidad = Enti
         ' Agregue cualquier inicialización después de la llamada a InitializeComponent().
 
     End Sub
@@ -38,6 +39,7 @@ Public Class Form2
         AplicarEstilo(Me, ClsVariablesSesion.Instancia)
         Me.Text = "Encuesta a " & Cls.EncuestaRespuesta.Entidad.ApeyNom
         Me.StartPosition = FormStartPosition.CenterScreen
+        Cls.CargarEncuestas()
         With ComboBox1
             .ValueMember = "id"
             .DisplayMember = "nombre"
@@ -343,10 +345,10 @@ Public Class Form2
                         If ctrl.Name.Contains("txtPregunta") = True Then 'se encarga de obtener la informacion de la pregunta para despues ponerla en el metodo persistir
                             np.Pregunta = ctrl.tag
                             np.pregunta_id = np.Pregunta.id
-                            ' encuesta_id comes from Cls.Encuesta. The remarks lookup below only
+                            ' encuesta_id comes from the chosen survey. The remarks lookup below only
                             ' finds its box when this id equals the one used to build the control
                             ' names.
-                            np.encuesta_id = Cls.Encuesta.id
+                            np.encuesta_id = encuestaSel.id
                             np.valor = CType(ctrl, TextBox).Text
                             If np.Pregunta.observacion = True Then
                                 ' The Count guard keeps First from throwing when no remarks box
@@ -365,7 +367,7 @@ Public Class Form2
                         If ctrl.Name.Contains("cbxEval") = True Then 'se encarga de obtener la informacion del combobox para despues ponerla en el metodo persistir
                             np.Pregunta = ctrl.tag
                             np.pregunta_id = np.Pregunta.id
-                            np.encuesta_id = Cls.Encuesta.id
+                            np.encuesta_id = encuestaSel.id
                             np.valor = CType(ctrl, ComboBox).Text
                             If np.Pregunta.observacion = True Then
                                 If Panel1.Controls.Cast(Of Object)().Where(Function(c) c.name = "txtObservacion" & np.encuesta_id & np.pregunta_id).Count > 0 Then
@@ -381,7 +383,7 @@ Public Class Form2
                         If ctrl.Name.Contains("nudPregunta") = True Then 'se encarga de obtener la informacion de la valoracion para despues ponerla en el metodo persistir
                             np.Pregunta = ctrl.tag
                             np.pregunta_id = np.Pregunta.id
-                            np.encuesta_id = Cls.Encuesta.id
+                            np.encuesta_id = encuestaSel.id
                             ' The NumericUpDown text is the shown number as a string, such as "7".
                             np.valor = CType(ctrl, NumericUpDown).Text
                             If np.Pregunta.observacion = True Then

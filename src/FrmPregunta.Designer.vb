@@ -93,6 +93,7 @@ Partial Class FrmPregunta
         'NUDnumeroP
         '
         Me.NUDnumeroP.Location = New System.Drawing.Point(112, 9)
+        Me.NUDnumeroP.Maximum = New Decimal(New Integer() {Integer.MaxValue, 0, 0, 0})
         Me.NUDnumeroP.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.NUDnumeroP.Name = "NUDnumeroP"
         Me.NUDnumeroP.Size = New System.Drawing.Size(32, 20)

@@ -21,6 +21,7 @@ Public Module Inicio
 
     Public Function CrearFormulario(args As String()) As Form
         Dim tipo = GetType(Inicio).Assembly.GetType("modComunicacion." & args(0), True, True)
+        If args.Length > 1 Then Return Activator.CreateInstance(tipo, ClsVariablesSesion.Instancia, entidad.FillById(CInt(args(1)), ClsVariablesSesion.Instancia.getConn))
         If tipo.GetConstructor({GetType(ClsVariablesSesion)}) IsNot Nothing Then
             Return Activator.CreateInstance(tipo, ClsVariablesSesion.Instancia)
         End If
