@@ -37,6 +37,11 @@ Public MustInherit Class dbENTIDAD(Of T As {dbENTIDAD(Of T), New})
         Return FillListBySql("SELECT * FROM " & GetType(T).Name, conn)
     End Function
 
+    ''' <summary>The row with that id, or Nothing.</summary>
+    Public Shared Function FillById(id As Integer, conn As MySqlConnection) As T
+        Return FillListBy("id", id, conn).FirstOrDefault
+    End Function
+
     ''' <summary>The rows whose column holds the value.</summary>
     Protected Shared Function FillListBy(columna As String, valor As Object, conn As MySqlConnection) As List(Of T)
         Return FillListBySql("SELECT * FROM " & GetType(T).Name & " WHERE " & columna & " = @p0", conn, valor)

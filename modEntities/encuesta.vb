@@ -17,8 +17,4 @@ Public Class encuesta
             _lstEncuestaPregunta = value
         End Set
     End Property
-
-    Public Shared Function FillById(id As Integer, conn As MySql.Data.MySqlClient.MySqlConnection) As encuesta
-        Return FillListBy("id", id, conn).FirstOrDefault
-    End Function
 End Class

@@ -16,8 +16,4 @@ Public Class entidad
             Return telefonos
         End Get
     End Property
-
-    Public Shared Function FillById(id As Integer, conn As MySql.Data.MySqlClient.MySqlConnection) As entidad
-        Return FillListBy("id", id, conn).FirstOrDefault
-    End Function
 End Class

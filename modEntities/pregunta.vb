@@ -5,8 +5,4 @@ Public Class pregunta
     Public Property tipo As String = ""
     Public Property observacion As Boolean
     Public Property baja As Boolean
-
-    Public Shared Function FillById(id As Integer, conn As MySql.Data.MySqlClient.MySqlConnection) As pregunta
-        Return FillListBy("id", id, conn).FirstOrDefault
-    End Function
 End Class
