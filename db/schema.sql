@@ -75,6 +75,79 @@ CREATE TABLE IF NOT EXISTS cliente (
   profesion_id INT NOT NULL DEFAULT 0
 );
 
+-- Tasks (issue 5): tasks, their categories and finalizations, communications and their lines,
+-- the users of each branch and the program's parameters.
+CREATE TABLE IF NOT EXISTS tarea_categoria (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descripcion VARCHAR(100) NOT NULL,
+  proceso VARCHAR(45) NOT NULL DEFAULT '',
+  tarea_categoria_padre_id INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tarea (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descripcion VARCHAR(400) NOT NULL DEFAULT '',
+  estado VARCHAR(20) NOT NULL DEFAULT 'INICIADA',
+  prioridad INT NOT NULL DEFAULT 0,
+  fecha_hora DATETIME NULL,
+  fecha_hora_tarea DATETIME NULL,
+  fecha_hora_fin DATETIME NULL,
+  telefono_contacto VARCHAR(100) NOT NULL DEFAULT '',
+  observaciones TEXT NULL,
+  entidad_id INT NOT NULL DEFAULT 0,
+  usuario_id_responsable INT NOT NULL DEFAULT 0,
+  usuario_id_registro INT NOT NULL DEFAULT 0,
+  tarea_categoria_id INT NOT NULL DEFAULT 0,
+  comunicacion_linea_id INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tarea_finalizacion (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descripcion VARCHAR(100) NOT NULL,
+  tarea_categoria_id INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tarea_tarea_finalizacion (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  tarea_id INT NOT NULL,
+  tarea_finalizacion_id INT NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS comunicacion (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  fecha_hora DATETIME NULL,
+  entidad_id INT NOT NULL DEFAULT 0,
+  comunicacion_cat_id INT NOT NULL DEFAULT 0,
+  comunicacion_estado_id INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS comunicacion_linea (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  comunicacion_id INT NOT NULL DEFAULT 0,
+  entidad_id INT NOT NULL DEFAULT 0,
+  usuario_id INT NOT NULL DEFAULT 0,
+  sucursal_id INT NOT NULL DEFAULT 0,
+  motivo_id INT NOT NULL DEFAULT 0,
+  observaciones TEXT NULL,
+  valoracion VARCHAR(20) NOT NULL DEFAULT '',
+  fechahora DATETIME NULL
+);
+
+CREATE TABLE IF NOT EXISTS usuario_sucursal (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  usuario_id INT NOT NULL,
+  sucursal_id INT NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS parametro (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL UNIQUE,
+  valor VARCHAR(500) NOT NULL DEFAULT '',
+  descripcion VARCHAR(300) NOT NULL DEFAULT '',
+  acceso INT NOT NULL DEFAULT 0,
+  grupo VARCHAR(45) NOT NULL DEFAULT ''
+);
+
 INSERT IGNORE INTO entidad (id, apellido, nombre, telefonos) VALUES (1, 'ADMINISTRADOR', 'SISTEMA', '');
 INSERT IGNORE INTO sucursal (id, nombre, nro, entidad_id) VALUES (1, 'CASA CENTRAL', 1, 1);
 INSERT IGNORE INTO usuario (id, usuario, clave, entidad_id) VALUES (1, 'admin', 'admin', 1);
@@ -82,3 +155,4 @@ INSERT IGNORE INTO comunicacion_estado (id, nombre, descripcion, cerrar, precarg
   (1, 'INICIADA', 'COMUNICACION INICIADA', 0, 1),
   (2, 'FINALIZADA', 'COMUNICACION FINALIZADA', 1, 1);
 INSERT IGNORE INTO motivo (id, descripcion, pertenece, precargada_sistema) VALUES (1, 'TAREA INICIADA', 'CLIENTE', 1);
+INSERT IGNORE INTO usuario_sucursal (id, usuario_id, sucursal_id) VALUES (1, 1, 1);

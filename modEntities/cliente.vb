@@ -14,4 +14,13 @@ Public Class cliente
             Return (apellido & " " & nombre).Trim
         End Get
     End Property
+
+    ' Tasks: the client's profession (an empty one when there is none).
+    Private _Profesion As profesion
+    Public ReadOnly Property Profesion As profesion
+        Get
+            If _Profesion Is Nothing Then _Profesion = If(profesion.FillById(profesion_id, ClsVariablesSesion.Instancia.getConn), New profesion)
+            Return _Profesion
+        End Get
+    End Property
 End Class

@@ -20,4 +20,9 @@ Public Class entidad
     Public Shared Function FillById(id As Integer, conn As MySql.Data.MySqlClient.MySqlConnection) As entidad
         Return FillListBy("id", id, conn).FirstOrDefault
     End Function
+
+    ''' <summary>The entities whose surname and name hold the text.</summary>
+    Public Shared Function FillListByApeyNom(texto As String, conn As MySql.Data.MySqlClient.MySqlConnection) As List(Of entidad)
+        Return FillListBySql("SELECT * FROM entidad WHERE CONCAT(apellido, ' ', nombre) LIKE @p0 ORDER BY apellido, nombre", conn, "%" & texto & "%")
+    End Function
 End Class

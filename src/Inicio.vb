@@ -24,6 +24,8 @@ Public Module Inicio
         If tipo.GetConstructor({GetType(ClsVariablesSesion)}) IsNot Nothing Then
             Return Activator.CreateInstance(tipo, ClsVariablesSesion.Instancia)
         End If
-        Return Activator.CreateInstance(tipo)
+        ' A constructor with no parameters, or only optional ones (FrmTarea(Optional grabar)).
+        Dim ctor = tipo.GetConstructors().First(Function(c) c.GetParameters().All(Function(p) p.IsOptional))
+        Return ctor.Invoke(ctor.GetParameters().Select(Function(p) Type.Missing).ToArray)
     End Function
 End Module
