@@ -148,6 +148,29 @@ CREATE TABLE IF NOT EXISTS parametro (
   grupo VARCHAR(45) NOT NULL DEFAULT ''
 );
 
+-- Task lists (issue 6): pre-invoices of dialogue lines and their change log, professions, branch colours.
+CREATE TABLE IF NOT EXISTS prefactura (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  comunicacion_linea_id INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS log (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  tabla VARCHAR(45) NOT NULL,
+  registro_id INT NOT NULL,
+  usuario_id INT NOT NULL DEFAULT 0,
+  fecha_hora DATETIME NULL,
+  descripcion VARCHAR(300) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS profesion (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descripcion VARCHAR(100) NOT NULL,
+  fecha_celebracion DATE NULL
+);
+
+ALTER TABLE sucursal ADD COLUMN IF NOT EXISTS color VARCHAR(20) NOT NULL DEFAULT '';
+
 INSERT IGNORE INTO entidad (id, apellido, nombre, telefonos) VALUES (1, 'ADMINISTRADOR', 'SISTEMA', '');
 INSERT IGNORE INTO sucursal (id, nombre, nro, entidad_id) VALUES (1, 'CASA CENTRAL', 1, 1);
 INSERT IGNORE INTO usuario (id, usuario, clave, entidad_id) VALUES (1, 'admin', 'admin', 1);

@@ -49,4 +49,9 @@ Partial Public Class ClsEnumerados
             _lst_Sucursal = value
         End Set
     End Property
+
+    ''' <summary>The login name of a user ("" when there is none), as the task grids show it.</summary>
+    Public Function NombreUsuario(id As Integer) As String
+        Return If(lst_Usuario.Find(Function(u) u.id = id)?.usuario, "")
+    End Function
 End Class

@@ -33,4 +33,21 @@ Public Class comunicacion_linea
     Public Shared Function FillById(id As Integer, conn As MySql.Data.MySqlClient.MySqlConnection) As comunicacion_linea
         Return FillListBy("id", id, conn).FirstOrDefault
     End Function
+
+    ' Task lists: the lines of a communication, and the names a grid of them shows.
+    Public Shared Function FillListByComunicacion(comunicacion_id As Integer, conn As MySql.Data.MySqlClient.MySqlConnection) As List(Of comunicacion_linea)
+        Return FillListBySql("SELECT * FROM comunicacion_linea WHERE comunicacion_id = @p0 ORDER BY fechahora, id", conn, comunicacion_id)
+    End Function
+
+    Public ReadOnly Property vUsuario As String
+        Get
+            Return ClsEnumerados.Instancia.NombreUsuario(usuario_id)
+        End Get
+    End Property
+
+    Public ReadOnly Property vMotivo As String
+        Get
+            Return If(ClsEnumerados.Instancia.Motivos.Find(Function(m) m.id = motivo_id)?.descripcion, "")
+        End Get
+    End Property
 End Class

@@ -12,4 +12,12 @@ Public Class sucursal
             Return _lst_UsuarioSucursal
         End Get
     End Property
+
+    ''' <summary>The branch's colour in the task lists (column color: a name or #RRGGBB); empty when it has none.</summary>
+    Public ReadOnly Property vColor As System.Drawing.Color
+        Get
+            Dim c = CStr(getAdicional("color"))
+            Return If(c = "", System.Drawing.Color.Empty, System.Drawing.ColorTranslator.FromHtml(c))
+        End Get
+    End Property
 End Class

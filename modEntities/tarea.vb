@@ -91,4 +91,29 @@ Public Class tarea
     End Function
 
     Public Property vPrefactura As prefactura
+
+    ''' <summary>The branch where the task's dialogue line was written (an empty one when there is none).</summary>
+    Public ReadOnly Property vSucursal As sucursal
+        Get
+            Return If(ClsEnumerados.Instancia.lst_Sucursal.Find(Function(s) s.id = Comunicacion_linea.sucursal_id), New sucursal)
+        End Get
+    End Property
+
+    Public ReadOnly Property SucursalNombre As String
+        Get
+            Return vSucursal.nombre
+        End Get
+    End Property
+
+    Public ReadOnly Property usrRegistro As String
+        Get
+            Return ClsEnumerados.Instancia.NombreUsuario(usuario_id_registro)
+        End Get
+    End Property
+
+    Public ReadOnly Property usrResponsable As String
+        Get
+            Return ClsEnumerados.Instancia.NombreUsuario(usuario_id_responsable)
+        End Get
+    End Property
 End Class

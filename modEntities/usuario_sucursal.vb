@@ -2,15 +2,13 @@ Imports MySql.Data.MySqlClient
 
 ''' <summary>
 ''' A user as a member of a branch (table usuario_sucursal: usuario_id, sucursal_id). It is the user itself,
-''' so a branch's list serves where users are wanted; Usuario gives the plain user.
+''' so a branch's list serves where users are wanted, and Usuario is the same object. A combo that shows
+''' "usuario" may read that property or the login name: both show the login name.
 ''' </summary>
 Public Class usuario_sucursal
     Inherits usuario
 
-    Private ReadOnly _Usuario As usuario
-
     Public Sub New(u As usuario)
-        _Usuario = u
         id = u.id
         MyBase.usuario = u.usuario
         entidad_id = u.entidad_id
@@ -18,9 +16,13 @@ Public Class usuario_sucursal
 
     Public Shadows ReadOnly Property Usuario As usuario
         Get
-            Return _Usuario
+            Return Me
         End Get
     End Property
+
+    Public Overrides Function ToString() As String
+        Return MyBase.usuario
+    End Function
 
     ''' <summary>The users of a branch.</summary>
     Public Shared Function FillListBySucursal(sucursal_id As Integer, conn As MySqlConnection) As List(Of usuario_sucursal)

@@ -2,6 +2,12 @@ Imports modEntities
 
 ''' <summary>What the task tests share: rows made for one test, and the session's caches read anew.</summary>
 Friend Module TareaAyuda
+    Public ReadOnly Property Sesion As ClsVariablesSesion
+        Get
+            Return ClsVariablesSesion.Instancia
+        End Get
+    End Property
+
     Public Function Escalar(sql As String, ParamArray valores() As Object) As Object
         Return dbTABLAS.Comando(sql, ClsVariablesSesion.Instancia.getConn, Nothing, valores).ExecuteScalar()
     End Function
@@ -37,17 +43,25 @@ Friend Module TareaAyuda
         Escalar("UPDATE parametro SET valor = @p1 WHERE nombre = @p0", nombre, valor)
     End Sub
 
-    ''' <summary>Answers the next entity picker: searches the text and takes the first entity found.</summary>
-    Public Sub ElegirEntidad(texto As String)
+    ''' <summary>Runs the action on the next form of that type once it shows (a modal one included); stop the timer when it may not come.</summary>
+    Public Function AlAbrir(Of F As Form)(accion As Action(Of F)) As Timer
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
-                               Dim dlg = Application.OpenForms.OfType(Of modEntidad.DlgEntidad).FirstOrDefault(Function(f) f.Visible)
-                               If dlg Is Nothing Then Return
+                               Dim frm = Application.OpenForms.OfType(Of F).FirstOrDefault(Function(x) x.Visible)
+                               If frm Is Nothing Then Return
                                t.Stop()
-                               dlg.txtBuscar.Text = texto
-                               dlg.btnBuscar.PerformClick()
-                               dlg.btnAceptar.PerformClick()
+                               accion(frm)
                            End Sub
         t.Start()
+        Return t
+    End Function
+
+    ''' <summary>Answers the next entity picker: searches the text and takes the first entity found.</summary>
+    Public Sub ElegirEntidad(texto As String)
+        AlAbrir(Of modEntidad.DlgEntidad)(Sub(dlg)
+                                              dlg.txtBuscar.Text = texto
+                                              dlg.btnBuscar.PerformClick()
+                                              dlg.btnAceptar.PerformClick()
+                                          End Sub)
     End Sub
 End Module

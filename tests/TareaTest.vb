@@ -7,12 +7,6 @@ Public Class TareaTest
         Iniciar()
     End Sub
 
-    Private ReadOnly Property Sesion As ClsVariablesSesion
-        Get
-            Return ClsVariablesSesion.Instancia
-        End Get
-    End Property
-
     Private Function Leer(id As Integer) As tarea
         Return ClsEnumerados.Instancia.lst_Estado_Tarea.SelectMany(Function(e) tarea.FillListByFilter(Sesion.getConn, 0, Nothing, Nothing, e, True, False, 0, 0)).FirstOrDefault(Function(t) t.id = id)
     End Function
