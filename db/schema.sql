@@ -60,7 +60,7 @@ CREATE TABLE IF NOT EXISTS motivo (
   descripcion_dialogo VARCHAR(150) NOT NULL DEFAULT '',
   orden INT NOT NULL DEFAULT 0,
   grupo VARCHAR(45) NOT NULL DEFAULT '',
-  emerge_dialogo TINYINT(1) NOT NULL DEFAULT 0,
+  emerge_dialogo TINYINT(1) NULL,
   baja DATETIME NULL,
   precargada_sistema TINYINT(1) NOT NULL DEFAULT 0
 );
@@ -75,6 +75,12 @@ CREATE TABLE IF NOT EXISTS cliente (
   profesion_id INT NOT NULL DEFAULT 0
 );
 
+CREATE TABLE IF NOT EXISTS comunicacion_cat_rol (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  comunicacion_cat_id INT NOT NULL,
+  rol_id INT NOT NULL
+);
+
 INSERT IGNORE INTO entidad (id, apellido, nombre, telefonos) VALUES (1, 'ADMINISTRADOR', 'SISTEMA', '');
 INSERT IGNORE INTO sucursal (id, nombre, nro, entidad_id) VALUES (1, 'CASA CENTRAL', 1, 1);
 INSERT IGNORE INTO usuario (id, usuario, clave, entidad_id) VALUES (1, 'admin', 'admin', 1);
@@ -82,3 +88,8 @@ INSERT IGNORE INTO comunicacion_estado (id, nombre, descripcion, cerrar, precarg
   (1, 'INICIADA', 'COMUNICACION INICIADA', 0, 1),
   (2, 'FINALIZADA', 'COMUNICACION FINALIZADA', 1, 1);
 INSERT IGNORE INTO motivo (id, descripcion, pertenece, precargada_sistema) VALUES (1, 'TAREA INICIADA', 'CLIENTE', 1);
+INSERT IGNORE INTO rol (id, nombre) VALUES (1, 'ADMINISTRADOR'), (2, 'VENDEDOR'), (3, 'TELEMARKETING');
+INSERT IGNORE INTO comunicacion_cat (id, descripcion, pertenece, usa_grupos, precargada_sistema) VALUES (1, 'LLAMADO', 'CLIENTE', 1, 1);
+INSERT IGNORE INTO motivo (id, descripcion, motivo_padre_id, pertenece, comunicacion_cat_id, grupo) VALUES
+  (2, 'CONSULTA', 0, 'CLIENTE', 1, 'ATENCION'),
+  (3, 'CONSULTA DE PRECIOS', 2, 'CLIENTE', 1, 'VENTAS');

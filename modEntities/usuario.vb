@@ -28,4 +28,16 @@ Public Class usuario
     Public Shared Widening Operator CType(u As usuario) As entidad
         Return New entidad With {.id = u.id, .apellido = u.Entidad.apellido, .nombre = u.Entidad.nombre, .telefonos = u.Entidad.telefonos}
     End Operator
+
+    Private _lst_UsuarioRol As List(Of usuario_rol)
+    ''' <summary>The user's roles; set to Nothing, they load anew.</summary>
+    Public Property lst_UsuarioRol As List(Of usuario_rol)
+        Get
+            If _lst_UsuarioRol Is Nothing Then _lst_UsuarioRol = ClsEnumerados.Instancia.Usuario_Roles.FindAll(Function(ur) ur.usuario_id = id)
+            Return _lst_UsuarioRol
+        End Get
+        Set(value As List(Of usuario_rol))
+            _lst_UsuarioRol = value
+        End Set
+    End Property
 End Class

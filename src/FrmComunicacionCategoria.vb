@@ -37,6 +37,8 @@ Public Class FrmComunicacionCategoria
     End Sub
 
     Private Sub Inicializar()
+        dgvComCat.AutoGenerateColumns = False
+        dgvRoles.AutoGenerateColumns = False
         btnBuscar.Image = My.Resources.Resources.buscar
         btnNuevo.Image = My.Resources.Resources.add
         btnEditar.Image = My.Resources.Resources.modif

@@ -7,6 +7,7 @@ Public Class FrmPrueba
 
     Private Sub FrmPrueba_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ClsEstilo.AplicarEstilo(Me, ClsVariablesSesion.Instancia)
+        dgvCategorias.AutoGenerateColumns = False
         dgvCategorias.DataSource = ClsEnumerados.Instancia.lst_ComunicacionCat
     End Sub
 
