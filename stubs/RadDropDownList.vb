@@ -117,8 +117,11 @@ Namespace Telerik.WinControls.UI
                 Return
             End If
             frm.Controls.Add(lista)
-            lista.Bounds = New Rectangle(frm.PointToClient(cbx.PointToScreen(New Point(0, cbx.Height))),
-                                         New Size(Math.Max(cbx.Width, cbx.DropDownWidth), lista.ItemHeight * Math.Min(8, indices.Count) + 4))
+            ' Under the control, or over it when the form has no room below.
+            Dim tamaño As New Size(Math.Max(cbx.Width, cbx.DropDownWidth), lista.ItemHeight * Math.Min(8, indices.Count) + 4)
+            Dim lugar = frm.PointToClient(cbx.PointToScreen(New Point(0, cbx.Height)))
+            If lugar.Y + tamaño.Height > frm.ClientSize.Height Then lugar.Y -= cbx.Height + tamaño.Height
+            lista.Bounds = New Rectangle(lugar, tamaño)
             lista.SelectedIndex = 0
             lista.BringToFront()
         End Sub
@@ -142,7 +145,12 @@ Namespace Telerik.WinControls.UI
 
         ''' <summary>Selects the highlighted suggestion in the control and closes the list.</summary>
         Private Sub Elegir()
-            If lista.SelectedIndex >= 0 Then Owner.Owner.SelectedIndex = indices(lista.SelectedIndex)
+            If lista.SelectedIndex >= 0 Then
+                Dim i = indices(lista.SelectedIndex)
+                Owner.Owner.SelectedIndex = i
+                ' Mono's combo box drops the index once it has handled the typed Enter: select it again after that.
+                Owner.Owner.BeginInvoke(New MethodInvoker(Sub() Owner.Owner.SelectedIndex = i))
+            End If
             Ocultar()
             Owner.Owner.Focus()
         End Sub
