@@ -1,5 +1,5 @@
 ''' <summary>Lists the screens read again and again, loaded once; a list set to Nothing loads anew.</summary>
-Partial Public Class ClsEnumerados
+Public Class ClsEnumerados
     Public Shared ReadOnly Property Instancia As New ClsEnumerados
 
     Public Enum Acceso
@@ -78,4 +78,97 @@ Partial Public Class ClsEnumerados
             _lst_Usuario = value
         End Set
     End Property
+
+    ''' <summary>The question types Form2 draws: a text box, a 0–10 rating, SI/NO/NO SABE.</summary>
+    Public ReadOnly Property lstTipoPregunta As List(Of tipo_pregunta) = New List(Of tipo_pregunta) From {
+        New tipo_pregunta With {.id = 1, .tipo = "COMENTARIO"},
+        New tipo_pregunta With {.id = 2, .tipo = "VALORACION"},
+        New tipo_pregunta With {.id = 3, .tipo = "SI/NO"}}
+
+    Private _lst_TareaCategoria As List(Of tarea_categoria)
+    Public Property lst_TareaCategoria As List(Of tarea_categoria)
+        Get
+            If _lst_TareaCategoria Is Nothing Then _lst_TareaCategoria = tarea_categoria.FillList(ClsVariablesSesion.Instancia.getConn)
+            Return _lst_TareaCategoria
+        End Get
+        Set(value As List(Of tarea_categoria))
+            _lst_TareaCategoria = value
+        End Set
+    End Property
+
+    ''' <summary>The processes a task category may run ("" = none).</summary>
+    Public ReadOnly Property lst_Tarea_categoria_proceso As New List(Of String) From {"", "CARTA", "LLAMADO"}
+
+    Public ReadOnly Property lst_Estado_Tarea As New List(Of String) From {"INICIADA", "PROCESANDO", "CONFLICTO", "FINALIZADA"}
+
+    Private _Tarea_Finalizaciones As List(Of tarea_finalizacion)
+    Public Property Tarea_Finalizaciones As List(Of tarea_finalizacion)
+        Get
+            If _Tarea_Finalizaciones Is Nothing Then _Tarea_Finalizaciones = tarea_finalizacion.FillList(ClsVariablesSesion.Instancia.getConn)
+            Return _Tarea_Finalizaciones
+        End Get
+        Set(value As List(Of tarea_finalizacion))
+            _Tarea_Finalizaciones = value
+        End Set
+    End Property
+
+    Private _Motivos As List(Of motivo)
+    ''' <summary>The active reasons.</summary>
+    Public Property Motivos As List(Of motivo)
+        Get
+            If _Motivos Is Nothing Then _Motivos = motivo.FillList(ClsVariablesSesion.Instancia.getConn).FindAll(Function(m) Not m.vDadaDeBaja)
+            Return _Motivos
+        End Get
+        Set(value As List(Of motivo))
+            _Motivos = value
+        End Set
+    End Property
+
+    Private _lst_Sucursal As List(Of sucursal)
+    Public Property lst_Sucursal As List(Of sucursal)
+        Get
+            If _lst_Sucursal Is Nothing Then _lst_Sucursal = sucursal.FillList(ClsVariablesSesion.Instancia.getConn)
+            Return _lst_Sucursal
+        End Get
+        Set(value As List(Of sucursal))
+            _lst_Sucursal = value
+        End Set
+    End Property
+
+    ''' <summary>The login name of a user ("" when there is none), as the task grids show it.</summary>
+    Public Function NombreUsuario(id As Integer) As String
+        Return If(lst_Usuario.Find(Function(u) u.id = id)?.usuario, "")
+    End Function
+
+    Private Shared ReadOnly Pertenece As String() = {"CLIENTE", "PROVEEDOR", "SUCURSAL"}
+
+    Private _lstComunicacionCategoriaRol As List(Of comunicacion_cat_rol)
+    Public Property lstComunicacionCategoriaRol As List(Of comunicacion_cat_rol)
+        Get
+            If _lstComunicacionCategoriaRol Is Nothing Then _lstComunicacionCategoriaRol = comunicacion_cat_rol.FillList(ClsVariablesSesion.Instancia.getConn)
+            Return _lstComunicacionCategoriaRol
+        End Get
+        Set(value As List(Of comunicacion_cat_rol))
+            _lstComunicacionCategoriaRol = value
+        End Set
+    End Property
+
+    ''' <summary>The areas a communication category belongs to; a new list on each read.</summary>
+    Public ReadOnly Property lst_Comunicacion_Pertenece As List(Of String)
+        Get
+            Return Pertenece.ToList
+        End Get
+    End Property
+
+    ''' <summary>The areas a reason belongs to; a new list on each read (callers insert into it).</summary>
+    Public ReadOnly Property lstMotivoPertenece As List(Of String)
+        Get
+            Return lst_Comunicacion_Pertenece
+        End Get
+    End Property
+
+    ''' <summary>The maximum length of a text column.</summary>
+    Public Function getLengthColumn(tabla As String, columna As String) As Integer
+        Return dbTABLAS.get_lstColumnas(tabla).Find(Function(c) c.COLUMN_NAME.Equals(columna, StringComparison.OrdinalIgnoreCase)).CHARACTER_MAXIMUM_LENGTH
+    End Function
 End Class
