@@ -75,6 +75,72 @@ CREATE TABLE IF NOT EXISTS cliente (
   profesion_id INT NOT NULL DEFAULT 0
 );
 
+-- Envelopes (FrmNuevoSobre, FrmGestionSobres)
+CREATE TABLE IF NOT EXISTS parametro (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL,
+  valor VARCHAR(500) NOT NULL DEFAULT '',
+  descripcion VARCHAR(500) NOT NULL DEFAULT '',
+  acceso INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS proveedor (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  razon_social VARCHAR(100) NOT NULL DEFAULT '',
+  fnombre VARCHAR(100) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS comprobante (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  tipo VARCHAR(20) NOT NULL,
+  nro_comprobante VARCHAR(20) NOT NULL DEFAULT '',
+  detalle VARCHAR(100) NOT NULL DEFAULT '',
+  proceso_id INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS mesa_entrada (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  fecha DATETIME NOT NULL,
+  nro_guia VARCHAR(13) NOT NULL DEFAULT '',
+  sucursal_id INT NOT NULL DEFAULT 0,
+  proveedor_id INT NOT NULL DEFAULT 0,
+  cliente_id INT NOT NULL DEFAULT 0,
+  sucursal_destino_id INT NOT NULL DEFAULT 0,
+  proveedor_destino_id INT NOT NULL DEFAULT 0,
+  cliente_destino_id INT NOT NULL DEFAULT 0,
+  usuario_id INT NOT NULL DEFAULT 0,
+  observaciones VARCHAR(600) NOT NULL DEFAULT '',
+  remitente VARCHAR(20) NOT NULL DEFAULT '',
+  destinatario VARCHAR(20) NOT NULL DEFAULT '',
+  fecha_anulacion DATETIME NULL
+);
+
+CREATE TABLE IF NOT EXISTS mesa_entrada_linea (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  mesa_entrada_id INT NOT NULL,
+  mercaderia VARCHAR(600) NOT NULL DEFAULT '',
+  nro_comprobante VARCHAR(20) NOT NULL DEFAULT '',
+  proceso_id INT NOT NULL DEFAULT 0,
+  cantidad_real DECIMAL(12,2) NOT NULL DEFAULT 0,
+  cantidad_registrada DECIMAL(12,2) NOT NULL DEFAULT 0,
+  observaciones VARCHAR(250) NOT NULL DEFAULT '',
+  usuario_id INT NOT NULL DEFAULT 0,
+  usuario_destino_id INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS mesa_entrada_seguimiento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  mesa_entrada_linea_id INT NOT NULL,
+  estado VARCHAR(20) NOT NULL,
+  fechahora DATETIME NOT NULL,
+  sucursal_id INT NOT NULL DEFAULT 0,
+  usuario_id INT NOT NULL DEFAULT 0,
+  cliente_id INT NOT NULL DEFAULT 0,
+  proveedor_id INT NOT NULL DEFAULT 0,
+  sucursal_seguimiento_id INT NOT NULL DEFAULT 0,
+  usuario_seguimiento_id INT NOT NULL DEFAULT 0
+);
+
 INSERT IGNORE INTO entidad (id, apellido, nombre, telefonos) VALUES (1, 'ADMINISTRADOR', 'SISTEMA', '');
 INSERT IGNORE INTO sucursal (id, nombre, nro, entidad_id) VALUES (1, 'CASA CENTRAL', 1, 1);
 INSERT IGNORE INTO usuario (id, usuario, clave, entidad_id) VALUES (1, 'admin', 'admin', 1);

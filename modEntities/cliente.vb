@@ -14,4 +14,8 @@ Public Class cliente
             Return (apellido & " " & nombre).Trim
         End Get
     End Property
+
+    Public Shared Function FillById(id As Integer) As cliente
+        Return FillListBy("id", id, ClsVariablesSesion.Instancia.getConn).FirstOrDefault
+    End Function
 End Class

@@ -321,12 +321,12 @@ Public Class FrmNuevoSobre
 
     Private Sub btnDestinatarioSucursal_Click(sender As Object, e As EventArgs) Handles btnDestinatarioSucursal.Click
         Dim dlg1 As DlgSucursal
-        ' With a branch sender, the dialog offers only that branch. Otherwise it offers every
-        ' branch except the session one.
+        ' With a branch sender, the dialog offers every branch except the session one. Otherwise
+        ' it offers only the session branch, which must then be the recipient.
         If remitente IsNot Nothing AndAlso remitente.GetType = GetType(sucursal) Then
-            dlg1 = New DlgSucursal(False, New List(Of sucursal)(New sucursal() {remitente}))
-        Else
             dlg1 = New DlgSucursal(False, ClsEnumerados.Instancia.lst_Sucursal.FindAll(Function(x) x.id <> ClsVariablesSesion.Instancia.Sucursal.id))
+        Else
+            dlg1 = New DlgSucursal(False, New List(Of sucursal)(New sucursal() {ClsVariablesSesion.Instancia.Sucursal}))
         End If
         ocultarTbxDestinatario()
         ' Unlike the supplier and client pickers, Tag is not checked for Nothing here.

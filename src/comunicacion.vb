@@ -1,68 +1,6 @@
 Imports modEntities
 
 ''' <summary>
-''' Holds the current question being edited and a cached list of all questions.
-''' </summary>
-Public Class ClsPregunta
-    Inherits ClsMain
-    Private _Pregunta As pregunta
-    Public Property Pregunta() As pregunta
-        Get
-            If (_Pregunta Is Nothing) Then
-                _Pregunta = New pregunta
-            End If
-            Return _Pregunta
-        End Get
-        Set(ByVal value As pregunta)
-            _Pregunta = value
-        End Set
-    End Property
-
-    Private _lstPregunta As List(Of pregunta)
-    Public Property lstPregunta() As List(Of pregunta)
-        Get
-            If _lstPregunta Is Nothing Then
-                _lstPregunta = New List(Of pregunta)
-                _lstPregunta = pregunta.FillList(ClsVariablesSesion.Instancia.getConn)
-            End If
-            Return _lstPregunta
-        End Get
-        Set(ByVal value As List(Of pregunta))
-            _lstPregunta = value
-        End Set
-    End Property
-
-    Public Sub PersistirPregunta()
-        With Pregunta
-            ' Any other row state saves nothing, but the cache is still cleared below.
-            If .EstadoFila = "N" Then
-                .Insert(getConn, gettrn)
-                lstPregunta.Add(Pregunta)
-            ElseIf .EstadoFila = "U" Then
-                .Update(getConn, gettrn)
-            End If
-
-        End With
-        ' Clearing the cache makes the next read of lstPregunta reload from the database, so the
-        ' list matches the saved rows.
-        lstPregunta = Nothing
-
-    End Sub
-
-    Function FindPregunta(pregunta As String, VerBaja As Boolean) As List(Of pregunta)
-        ' A null search text throws here. An empty one returns every row for the chosen baja
-        ' value.
-        If pregunta.Length > 0 Then
-            ' Contains is case-sensitive. Only rows whose baja equals VerBaja come back, so True
-            ' lists deactivated questions only.
-            Return lstPregunta.Where(Function(x) x.pregunta.Contains(pregunta) And x.baja = VerBaja).ToList
-        Else
-            Return lstPregunta.Where(Function(x) x.baja = VerBaja).ToList
-        End If
-    End Function
-
-End Class
-''' <summary>
 ''' Saves envelopes with their lines and writes tracking records stamped with the session branch and
 ''' user.
 ''' </summary>

@@ -11,13 +11,14 @@ Public Module Ayuda
         If ClsVariablesSesion.Instancia.Usuario Is Nothing Then modComunicacion.Inicio.IniciarSesion()
     End Sub
 
-    ''' <summary>Answers the next modal window of the given type (a message box by default) with a result.</summary>
-    Public Sub Responder(resultado As DialogResult, Optional tipo As String = "MessageBoxForm")
+    ''' <summary>Answers the next modal window of the given type (a message box by default) with a result, after running accion on it.</summary>
+    Public Sub Responder(resultado As DialogResult, Optional tipo As String = "MessageBoxForm", Optional accion As Action(Of Form) = Nothing)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms
                                    If f.GetType.Name = tipo AndAlso f.Visible Then
                                        t.Stop()
+                                       If accion IsNot Nothing Then accion(f)
                                        f.DialogResult = resultado
                                        f.Close()
                                        Exit For

@@ -1,0 +1,75 @@
+''' <summary>One document of an envelope, with its movements (mesa_entrada_seguimiento).</summary>
+Public Class mesa_entrada_linea
+    Inherits dbENTIDAD(Of mesa_entrada_linea)
+    Public Property mesa_entrada_id As Integer
+    Public Property mercaderia As String = ""
+    Public Property nro_comprobante As String = ""
+    Public Property proceso_id As Integer
+    Public Property cantidad_real As Decimal
+    Public Property cantidad_registrada As Decimal
+    Public Property observaciones As String = ""
+    Public Property usuario_id As Integer
+    Public Property usuario_destino_id As Integer
+    ''' <summary>The voucher the line was made from (not stored).</summary>
+    Public Property comprobanteAux As ComprobanteAux
+    ''' <summary>The voucher's process; only its id is stored.</summary>
+    Public Property Proceso As Object
+
+    Private _Mesa_entrada As mesa_entrada
+    Private _lst_MesaEntradaSeguimiento As List(Of mesa_entrada_seguimiento)
+
+    Public Property Mesa_entrada As mesa_entrada
+        Get
+            If _Mesa_entrada Is Nothing AndAlso mesa_entrada_id > 0 Then _Mesa_entrada = Global.modEntities.mesa_entrada.FillById(mesa_entrada_id)
+            Return _Mesa_entrada
+        End Get
+        Set(value As mesa_entrada)
+            _Mesa_entrada = value
+        End Set
+    End Property
+
+    ''' <summary>The user who sends the document (usuario_id says who on a loaded line).</summary>
+    Public Property Usuario As usuario
+    ''' <summary>The user the document is for (usuario_destino_id says who on a loaded line).</summary>
+    Public Property UsuarioDestino As usuario
+
+    ''' <summary>The line's movements; read from the database again after being set to Nothing.</summary>
+    Public Property lst_MesaEntradaSeguimiento As List(Of mesa_entrada_seguimiento)
+        Get
+            If _lst_MesaEntradaSeguimiento Is Nothing Then
+                _lst_MesaEntradaSeguimiento = If(id > 0, mesa_entrada_seguimiento.FillListByLinea(id), New List(Of mesa_entrada_seguimiento))
+            End If
+            Return _lst_MesaEntradaSeguimiento
+        End Get
+        Set(value As List(Of mesa_entrada_seguimiento))
+            _lst_MesaEntradaSeguimiento = value
+        End Set
+    End Property
+
+    Public ReadOnly Property vUsuarioOrigen As String
+        Get
+            Return NombreUsuario(usuario_id)
+        End Get
+    End Property
+
+    Public ReadOnly Property vUsuarioDestino As String
+        Get
+            Return NombreUsuario(usuario_destino_id)
+        End Get
+    End Property
+
+    Public ReadOnly Property vComprobante As String
+        Get
+            Return mercaderia
+        End Get
+    End Property
+
+    Private Shared Function NombreUsuario(id As Integer) As String
+        Dim u = ClsEnumerados.Instancia.lst_Usuario.Find(Function(x) x.id = id)
+        Return If(u Is Nothing, "", u.usuario)
+    End Function
+
+    Friend Shared Function FillListByMesaEntrada(mesa_entrada_id As Integer) As List(Of mesa_entrada_linea)
+        Return FillListBy("mesa_entrada_id", mesa_entrada_id, ClsVariablesSesion.Instancia.getConn)
+    End Function
+End Class
