@@ -112,7 +112,8 @@ CREATE TABLE IF NOT EXISTS mesa_entrada (
   observaciones VARCHAR(600) NOT NULL DEFAULT '',
   remitente VARCHAR(20) NOT NULL DEFAULT '',
   destinatario VARCHAR(20) NOT NULL DEFAULT '',
-  fecha_anulacion DATETIME NULL
+  fecha_anulacion DATETIME NULL,
+  usuario_id_anulador INT NULL
 );
 
 CREATE TABLE IF NOT EXISTS mesa_entrada_linea (
@@ -132,13 +133,39 @@ CREATE TABLE IF NOT EXISTS mesa_entrada_seguimiento (
   id INT AUTO_INCREMENT PRIMARY KEY,
   mesa_entrada_linea_id INT NOT NULL,
   estado VARCHAR(20) NOT NULL,
-  fechahora DATETIME NOT NULL,
+  fechahora DATETIME(6) NOT NULL,
   sucursal_id INT NOT NULL DEFAULT 0,
   usuario_id INT NOT NULL DEFAULT 0,
   cliente_id INT NOT NULL DEFAULT 0,
   proveedor_id INT NOT NULL DEFAULT 0,
   sucursal_seguimiento_id INT NOT NULL DEFAULT 0,
-  usuario_seguimiento_id INT NOT NULL DEFAULT 0
+  usuario_seguimiento_id INT NOT NULL DEFAULT 0,
+  anulacion_usuario_id INT NULL,
+  fecha_anulacion DATETIME NULL
+);
+
+CREATE TABLE IF NOT EXISTS formulario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre_form VARCHAR(60) NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS formulario_rol (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  formulario_id INT NOT NULL,
+  rol_id INT NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS permiso (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL,
+  descripcion VARCHAR(300) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS usuario_autorizado (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  usuario_id INT NOT NULL,
+  permiso VARCHAR(100) NOT NULL,
+  nivel INT NOT NULL DEFAULT 0
 );
 
 INSERT IGNORE INTO entidad (id, apellido, nombre, telefonos) VALUES (1, 'ADMINISTRADOR', 'SISTEMA', '');
@@ -148,3 +175,10 @@ INSERT IGNORE INTO comunicacion_estado (id, nombre, descripcion, cerrar, precarg
   (1, 'INICIADA', 'COMUNICACION INICIADA', 0, 1),
   (2, 'FINALIZADA', 'COMUNICACION FINALIZADA', 1, 1);
 INSERT IGNORE INTO motivo (id, descripcion, pertenece, precargada_sistema) VALUES (1, 'TAREA INICIADA', 'CLIENTE', 1);
+-- The mesa de entrada: a role that holds FrmNuevoSobre; the administrator has it.
+INSERT INTO formulario (nombre_form) SELECT 'FrmNuevoSobre' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM formulario WHERE nombre_form = 'FrmNuevoSobre');
+INSERT INTO rol (nombre) SELECT 'MESA DE ENTRADA' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM rol WHERE nombre = 'MESA DE ENTRADA');
+INSERT INTO formulario_rol (formulario_id, rol_id) SELECT f.id, r.id FROM formulario f, rol r
+  WHERE f.nombre_form = 'FrmNuevoSobre' AND r.nombre = 'MESA DE ENTRADA' AND NOT EXISTS (SELECT 1 FROM formulario_rol x WHERE x.formulario_id = f.id AND x.rol_id = r.id);
+INSERT INTO usuario_rol (usuario_id, rol_id) SELECT 1, r.id FROM rol r
+  WHERE r.nombre = 'MESA DE ENTRADA' AND NOT EXISTS (SELECT 1 FROM usuario_rol x WHERE x.usuario_id = 1 AND x.rol_id = r.id);

@@ -78,4 +78,47 @@ Public Class mesa_entrada
         Dim sql = "SELECT COALESCE(MAX(CAST(SUBSTRING(nro_guia, 6) AS UNSIGNED)), 0) + 1 FROM mesa_entrada WHERE sucursal_id = @p0"
         Return CInt(dbTABLAS.Comando(sql, ClsVariablesSesion.Instancia.getConn, Nothing, sucursal_id).ExecuteScalar())
     End Function
+
+    ''' <summary>The envelopes of the days from desde to hasta that the branch sent or received.</summary>
+    Public Shared Function FillListBySucursalOrigenODestino(desde As Date, hasta As Date, sucursal_id As Integer, conn As MySql.Data.MySqlClient.MySqlConnection) As List(Of mesa_entrada)
+        Return FillListBySql("SELECT * FROM mesa_entrada WHERE fecha >= @p0 AND fecha < @p1 AND (sucursal_id = @p2 OR sucursal_destino_id = @p2)",
+                             conn, desde.Date, hasta.Date.AddDays(1), sucursal_id)
+    End Function
+
+    Public ReadOnly Property vUsuarioNombre As String
+        Get
+            Return mesa_entrada_seguimiento.NombreUsuario(usuario_id)
+        End Get
+    End Property
+
+    Public ReadOnly Property vCantidadLineas As Integer
+        Get
+            Return lst_MesaEntradaLinea.Count
+        End Get
+    End Property
+
+    Public ReadOnly Property vAnulada As Boolean
+        Get
+            Return fecha_anulacion <> Nothing
+        End Get
+    End Property
+
+    ''' <summary>Sent to the session branch and waiting there: a document was last sent to the branch itself (to no user).</summary>
+    Public ReadOnly Property vSePuedeRecibir As Boolean
+        Get
+            Return Not vAnulada AndAlso sucursal_destino_id = ClsVariablesSesion.Instancia.Sucursal.id AndAlso
+                lst_MesaEntradaLinea.Exists(Function(l) l.vUltimoEstado = mesa_entrada_seguimiento.ESTADO_ENVIADO AndAlso l.vUltimoSeguimiento.usuario_seguimiento_id = 0)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' No document has moved since the envelope was made: each keeps at most the movements that
+    ''' sending laid down (two when the recipient is a branch, three otherwise), undone ones aside.
+    ''' </summary>
+    Public ReadOnly Property vPuedeAnularse As Boolean
+        Get
+            Dim alCrear = If(sucursal_destino_id > 0, 2, 3)
+            Return Not vAnulada AndAlso lst_MesaEntradaLinea.TrueForAll(Function(l) l.lst_MesaEntradaSeguimiento.Where(Function(m) Not m.vEstaAnulado).Count <= alCrear)
+        End Get
+    End Property
 End Class

@@ -48,13 +48,13 @@ Public Class mesa_entrada_linea
 
     Public ReadOnly Property vUsuarioOrigen As String
         Get
-            Return NombreUsuario(usuario_id)
+            Return mesa_entrada_seguimiento.NombreUsuario(usuario_id)
         End Get
     End Property
 
     Public ReadOnly Property vUsuarioDestino As String
         Get
-            Return NombreUsuario(usuario_destino_id)
+            Return mesa_entrada_seguimiento.NombreUsuario(usuario_destino_id)
         End Get
     End Property
 
@@ -64,12 +64,39 @@ Public Class mesa_entrada_linea
         End Get
     End Property
 
-    Private Shared Function NombreUsuario(id As Integer) As String
-        Dim u = ClsEnumerados.Instancia.lst_Usuario.Find(Function(x) x.id = id)
-        Return If(u Is Nothing, "", u.usuario)
-    End Function
-
     Friend Shared Function FillListByMesaEntrada(mesa_entrada_id As Integer) As List(Of mesa_entrada_linea)
         Return FillListBy("mesa_entrada_id", mesa_entrada_id, ClsVariablesSesion.Instancia.getConn)
     End Function
+
+    ''' <summary>The movements that stand (not undone), oldest first.</summary>
+    Private ReadOnly Property Vigentes As List(Of mesa_entrada_seguimiento)
+        Get
+            Return lst_MesaEntradaSeguimiento.Where(Function(m) Not m.vEstaAnulado).OrderBy(Function(m) m.fechahora).ThenBy(Function(m) m.id).ToList
+        End Get
+    End Property
+
+    ''' <summary>The last movement that stands; Nothing when none does.</summary>
+    Public ReadOnly Property vUltimoSeguimiento As mesa_entrada_seguimiento
+        Get
+            Return Vigentes.LastOrDefault
+        End Get
+    End Property
+
+    ''' <summary>The state of the last movement that stands; "" when none does.</summary>
+    Public ReadOnly Property vUltimoEstado As String
+        Get
+            Return If(vUltimoSeguimiento Is Nothing, "", vUltimoSeguimiento.estado)
+        End Get
+    End Property
+
+    ''' <summary>Whether the states of the last movements that stand are these, newest first.</summary>
+    Public Function get_vUltimosEstados(estados As List(Of String)) As Boolean
+        Return Vigentes.Select(Function(m) m.estado).Reverse.Take(estados.Count).SequenceEqual(estados)
+    End Function
+
+    Public ReadOnly Property vRechazado As Boolean
+        Get
+            Return vUltimoEstado = mesa_entrada_seguimiento.ESTADO_RECHAZADO
+        End Get
+    End Property
 End Class

@@ -28,4 +28,15 @@ Public Class usuario
     Public Shared Widening Operator CType(u As usuario) As entidad
         Return New entidad With {.id = u.id, .apellido = u.Entidad.apellido, .nombre = u.Entidad.nombre, .telefonos = u.Entidad.telefonos}
     End Operator
+
+    Private _lst_UsuarioRol As List(Of usuario_rol)
+    Public Property lst_UsuarioRol As List(Of usuario_rol)
+        Get
+            If _lst_UsuarioRol Is Nothing Then _lst_UsuarioRol = usuario_rol.FillList(ClsVariablesSesion.Instancia.getConn).FindAll(Function(r) r.usuario_id = id)
+            Return _lst_UsuarioRol
+        End Get
+        Set(value As List(Of usuario_rol))
+            _lst_UsuarioRol = value
+        End Set
+    End Property
 End Class

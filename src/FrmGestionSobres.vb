@@ -249,11 +249,8 @@ Public Class FrmGestionSobres
     Private Sub VolverAAtrasSobre()
         Cls.IniciarTrn()
         Try
-            ' This acts on the selected document rows, not on every line of sobreSel. dgvDocumento
-            ' has MultiSelect off, so at most one row is undone.
-            For Each row As DataGridViewRow In dgvDocumento.SelectedRows
-                Dim documento As New mesa_entrada_linea
-                documento = DirectCast(row.DataBoundItem, mesa_entrada_linea)
+            ' This acts on every document of the selected envelope, as its message says.
+            For Each documento In sobreSel.lst_MesaEntradaLinea
                 Dim seguimiento As New mesa_entrada_seguimiento
                 ' Undo does not delete anything. It stamps the last movement with the undoing user
                 ' and time and saves it, so the movement history keeps the annulled row.
@@ -287,10 +284,8 @@ Public Class FrmGestionSobres
     Private Sub VolverAAtrasDocumento()
         Cls.IniciarTrn()
         Try
-            ' This walks every line of Cls.MesaEntrada, not the selected document row. In this
-            ' form Cls.MesaEntrada is assigned only in recibirSobre, so it holds the envelope last
-            ' received in this session.
-            For Each documento In Cls.MesaEntrada.lst_MesaEntradaLinea
+            ' This acts on the selected document only, as its message says.
+            For Each documento In {documentoSel}
                 Dim seguimiento As New mesa_entrada_seguimiento
                 seguimiento = documento.vUltimoSeguimiento
                 seguimiento.vAnulacionUsuarioIdAdic = ClsVariablesSesion.Instancia.Usuario.id

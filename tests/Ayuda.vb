@@ -16,7 +16,7 @@ Public Module Ayuda
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms
-                                   If f.GetType.Name = tipo AndAlso f.Visible Then
+                                   If f.GetType.Name = tipo AndAlso f.Visible AndAlso f.DialogResult = DialogResult.None Then
                                        t.Stop()
                                        If accion IsNot Nothing Then accion(f)
                                        f.DialogResult = resultado

@@ -7,32 +7,6 @@ Public Class NuevoSobreTest
         Iniciar()
     End Sub
 
-    Private ReadOnly Property Sesion As ClsVariablesSesion
-        Get
-            Return ClsVariablesSesion.Instancia
-        End Get
-    End Property
-
-    ''' <summary>Sends the form's envelope; returns the sheet's text ("" when nothing was sent).</summary>
-    Private Function Enviar(frm As FrmNuevoSobre, mensajes As List(Of String)) As String
-        Dim hoja = ""
-        Leer(mensajes)
-        Elegir("FrmConsultaReports", Sub(f) hoja = CType(f, modReportes.FrmConsultaReports).ReportViewer1.Hoja.Text)
-        frm.btnEnviar.PerformButtonClick()
-        Return hoja
-    End Function
-
-    Private Function AgregarOtros(frm As FrmNuevoSobre, texto As String) As Integer
-        Elegir("FrmIngresarObservacion", Sub(f) CType(f, modEntidad.FrmIngresarObservacion).tbxTexto.Text = texto)
-        frm.btnAgregarOtros.PerformClick()
-        Return frm.dgv.Rows.Count - 1
-    End Function
-
-    Private Sub ElegirFila(frm As FrmNuevoSobre, i As Integer)
-        frm.dgv.CurrentCell = frm.dgv.Rows(i).Cells(frm.colComprobante.Index)
-        frm.dgv.Rows(i).Selected = True
-    End Sub
-
     <Fact>
     Public Sub EnviarASucursalConComprobanteYOtros()
         Dim destino = NuevaSucursal()
@@ -84,19 +58,6 @@ Public Class NuevoSobreTest
         End Using
     End Sub
 
-    ''' <summary>Sends an envelope with one free-text line from and to what the actions pick; returns it.</summary>
-    Private Function Sobre(remitente As Action(Of FrmNuevoSobre), destinatario As Action(Of FrmNuevoSobre)) As mesa_entrada
-        Using frm As New FrmNuevoSobre
-            frm.Show()
-            remitente(frm)
-            destinatario(frm)
-            AgregarOtros(frm, "CARTA")
-            Application.DoEvents()
-            Enviar(frm, New List(Of String))
-            Return CType(frm.Tag, mesa_entrada)
-        End Using
-    End Function
-
     Private Function Estados(sobre As mesa_entrada) As String
         Dim movs = Movimientos(sobre.lst_MesaEntradaLinea.Single)
         Assert.Equal(movs.Count, movs.Select(Function(m) m.fechahora).Distinct.Count)
@@ -110,17 +71,18 @@ Public Class NuevoSobreTest
         Dim prov As New proveedor With {.razon_social = Unico("PROVEEDOR")}
         prov.Insert(Sesion.getConn, Nothing)
         Dim propia As Action(Of FrmNuevoSobre) = Sub(f) f.btnRemitenteSucursal.PerformClick()
+        Dim carta As Action(Of FrmNuevoSobre) = Sub(f) AgregarOtros(f, "CARTA")
 
         Dim aCliente = Sobre(propia, Sub(f)
                                          Buscar("DlgCliente", cli.nro_documento)
                                          f.btnDestinatarioCliente.PerformClick()
-                                     End Sub)
+                                     End Sub, carta)
         Assert.Equal(String.Format("CREADO(0,0,{0}) ENVIADO({1},0,0) ENTREGADO({1},0,0)", Sesion.Sucursal.id, cli.id), Estados(aCliente))
 
         Dim aOtro = Sobre(propia, Sub(f)
                                       f.btnDestinatarioOtros.PerformClick()
                                       f.tbxDestinatario.Text = "ESCRIBANIA PEREZ"
-                                  End Sub)
+                                  End Sub, carta, enviarA:=Sesion.Sucursal.nombre)
         Assert.Equal(String.Format("CREADO(0,0,{0}) ENVIADO(0,0,0) ENTREGADO(0,0,0)", Sesion.Sucursal.id), Estados(aOtro))
         Assert.Equal("ESCRIBANIA PEREZ", aOtro.vDestinatario)
 
@@ -131,7 +93,7 @@ Public Class NuevoSobreTest
                                 Sub(f)
                                     Buscar("DlgSucursal", Sesion.Sucursal.nombre)
                                     f.btnDestinatarioSucursal.PerformClick()
-                                End Sub)
+                                End Sub, carta)
         Assert.Equal(String.Format("CREADO(0,0,{0}) RECIBIDO(0,0,{0})", Sesion.Sucursal.id), Estados(deProveedor))
         Assert.Equal("Proveedor: " & prov.razon_social, deProveedor.vRemitente)
 
