@@ -209,6 +209,91 @@ CREATE TABLE IF NOT EXISTS comunicacion_cat_rol (
   rol_id INT NOT NULL
 );
 
+-- Envelopes (FrmNuevoSobre, FrmGestionSobres)
+CREATE TABLE IF NOT EXISTS proveedor (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  razon_social VARCHAR(100) NOT NULL DEFAULT '',
+  fnombre VARCHAR(100) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS comprobante (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  tipo VARCHAR(20) NOT NULL,
+  nro_comprobante VARCHAR(20) NOT NULL DEFAULT '',
+  detalle VARCHAR(100) NOT NULL DEFAULT '',
+  proceso_id INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS mesa_entrada (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  fecha DATETIME NOT NULL,
+  nro_guia VARCHAR(13) NOT NULL DEFAULT '',
+  sucursal_id INT NOT NULL DEFAULT 0,
+  proveedor_id INT NOT NULL DEFAULT 0,
+  cliente_id INT NOT NULL DEFAULT 0,
+  sucursal_destino_id INT NOT NULL DEFAULT 0,
+  proveedor_destino_id INT NOT NULL DEFAULT 0,
+  cliente_destino_id INT NOT NULL DEFAULT 0,
+  usuario_id INT NOT NULL DEFAULT 0,
+  observaciones VARCHAR(600) NOT NULL DEFAULT '',
+  remitente VARCHAR(20) NOT NULL DEFAULT '',
+  destinatario VARCHAR(20) NOT NULL DEFAULT '',
+  fecha_anulacion DATETIME NULL,
+  usuario_id_anulador INT NULL
+);
+
+CREATE TABLE IF NOT EXISTS mesa_entrada_linea (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  mesa_entrada_id INT NOT NULL,
+  mercaderia VARCHAR(600) NOT NULL DEFAULT '',
+  nro_comprobante VARCHAR(20) NOT NULL DEFAULT '',
+  proceso_id INT NOT NULL DEFAULT 0,
+  cantidad_real DECIMAL(12,2) NOT NULL DEFAULT 0,
+  cantidad_registrada DECIMAL(12,2) NOT NULL DEFAULT 0,
+  observaciones VARCHAR(250) NOT NULL DEFAULT '',
+  usuario_id INT NOT NULL DEFAULT 0,
+  usuario_destino_id INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS mesa_entrada_seguimiento (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  mesa_entrada_linea_id INT NOT NULL,
+  estado VARCHAR(20) NOT NULL,
+  fechahora DATETIME(6) NOT NULL,
+  sucursal_id INT NOT NULL DEFAULT 0,
+  usuario_id INT NOT NULL DEFAULT 0,
+  cliente_id INT NOT NULL DEFAULT 0,
+  proveedor_id INT NOT NULL DEFAULT 0,
+  sucursal_seguimiento_id INT NOT NULL DEFAULT 0,
+  usuario_seguimiento_id INT NOT NULL DEFAULT 0,
+  anulacion_usuario_id INT NULL,
+  fecha_anulacion DATETIME NULL
+);
+
+CREATE TABLE IF NOT EXISTS formulario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre_form VARCHAR(60) NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS formulario_rol (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  formulario_id INT NOT NULL,
+  rol_id INT NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS permiso (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL,
+  descripcion VARCHAR(300) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS usuario_autorizado (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  usuario_id INT NOT NULL,
+  permiso VARCHAR(100) NOT NULL,
+  nivel INT NOT NULL DEFAULT 0
+);
+
 INSERT IGNORE INTO entidad (id, apellido, nombre, telefonos) VALUES (1, 'ADMINISTRADOR', 'SISTEMA', '');
 INSERT IGNORE INTO sucursal (id, nombre, nro, entidad_id) VALUES (1, 'CASA CENTRAL', 1, 1);
 INSERT IGNORE INTO usuario (id, usuario, clave, entidad_id) VALUES (1, 'admin', 'admin', 1);
@@ -222,3 +307,10 @@ INSERT IGNORE INTO comunicacion_cat (id, descripcion, pertenece, usa_grupos, pre
 INSERT IGNORE INTO motivo (id, descripcion, motivo_padre_id, pertenece, comunicacion_cat_id, grupo) VALUES
   (2, 'CONSULTA', 0, 'CLIENTE', 1, 'ATENCION'),
   (3, 'CONSULTA DE PRECIOS', 2, 'CLIENTE', 1, 'VENTAS');
+-- The mesa de entrada: a role that holds FrmNuevoSobre; the administrator has it.
+INSERT INTO formulario (nombre_form) SELECT 'FrmNuevoSobre' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM formulario WHERE nombre_form = 'FrmNuevoSobre');
+INSERT INTO rol (nombre) SELECT 'MESA DE ENTRADA' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM rol WHERE nombre = 'MESA DE ENTRADA');
+INSERT INTO formulario_rol (formulario_id, rol_id) SELECT f.id, r.id FROM formulario f, rol r
+  WHERE f.nombre_form = 'FrmNuevoSobre' AND r.nombre = 'MESA DE ENTRADA' AND NOT EXISTS (SELECT 1 FROM formulario_rol x WHERE x.formulario_id = f.id AND x.rol_id = r.id);
+INSERT INTO usuario_rol (usuario_id, rol_id) SELECT 1, r.id FROM rol r
+  WHERE r.nombre = 'MESA DE ENTRADA' AND NOT EXISTS (SELECT 1 FROM usuario_rol x WHERE x.usuario_id = 1 AND x.rol_id = r.id);

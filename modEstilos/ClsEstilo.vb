@@ -5,5 +5,14 @@ Public Class ClsEstilo
     Public Shared Sub AplicarEstilo(frm As Form, sesion As ClsVariablesSesion)
         frm.Font = New Font("Microsoft Sans Serif", 8.25!)
         frm.BackColor = Color.WhiteSmoke
+        ' A grid laid out in the designer shows only its own columns.
+        For Each dgv In Todos(frm).OfType(Of DataGridView)
+            dgv.AutoGenerateColumns = dgv.Columns.Count = 0
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then GrillasMono.Preparar(dgv)
+        Next
     End Sub
+
+    Private Shared Function Todos(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(h) {h}.Concat(Todos(h)))
+    End Function
 End Class

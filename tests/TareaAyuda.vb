@@ -2,12 +2,6 @@ Imports modEntities
 
 ''' <summary>What the task tests share: rows made for one test, and the session's caches read anew.</summary>
 Friend Module TareaAyuda
-    Public ReadOnly Property Sesion As ClsVariablesSesion
-        Get
-            Return ClsVariablesSesion.Instancia
-        End Get
-    End Property
-
     Public Function Escalar(sql As String, ParamArray valores() As Object) As Object
         Return dbTABLAS.Comando(sql, ClsVariablesSesion.Instancia.getConn, Nothing, valores).ExecuteScalar()
     End Function
