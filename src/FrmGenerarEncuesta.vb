@@ -8,9 +8,9 @@ Public Class FrmGenerarEncuesta
     Dim p As Boolean = True
     Private iniciando As Boolean
     Private dt As New DataTable
-    Dim bgsEncuestas As New BindingSource(GetType(encuesta), "")
-    Dim bgsEncuestasPregunta As New BindingSource(GetType(encuesta_pregunta), "")
-    Dim bgsPregunta As New BindingSource(GetType(pregunta), "")
+    Dim bgsEncuestas As New BindingSource()
+    Dim bgsEncuestasPregunta As New BindingSource()
+    Dim bgsPregunta As New BindingSource
 #End Region
 
 #Region "Inicio"
