@@ -4,12 +4,6 @@ Public Class comunicacion_cat
     Public Property pertenece As String = ""
     Public Property baja As Date
 
-    Public ReadOnly Property vDadaDeBaja As Boolean
-        Get
-            Return baja <> Nothing
-        End Get
-    End Property
-
     Private _lstComunicacionCategoriaRol As List(Of comunicacion_cat_rol)
     ''' <summary>The roles the category is offered to; a new category starts with none.</summary>
     Public Property lstComunicacionCategoriaRol As List(Of comunicacion_cat_rol)

@@ -5,12 +5,6 @@ Public Class comunicacion_estado
     Public Property cerrar As Boolean
     Public Property baja As Date
 
-    Public ReadOnly Property vDadaDeBaja As Boolean
-        Get
-            Return baja <> Nothing
-        End Get
-    End Property
-
     Public ReadOnly Property cierraComunicacion As Boolean
         Get
             Return cerrar

@@ -20,6 +20,14 @@ Public MustInherit Class dbENTIDAD(Of T As {dbENTIDAD(Of T), New})
         _adicional(clave) = valor
     End Sub
 
+    ''' <summary>True when the row's baja holds a value other than its type's empty one: the row was deactivated.</summary>
+    Public ReadOnly Property vDadaDeBaja As Boolean
+        Get
+            Dim baja = Propiedad("baja")
+            Return baja IsNot Nothing AndAlso Not Equals(baja.GetValue(Me), dbCOLUMNS.getDefaultValue(baja.PropertyType))
+        End Get
+    End Property
+
     Public ReadOnly Property esPrecargadaSistema As Boolean
         Get
             Dim valor = getAdicional("precargada_sistema")
