@@ -28,10 +28,15 @@ Public MustInherit Class dbENTIDAD(Of T As {dbENTIDAD(Of T), New})
         End Get
     End Property
 
+    ''' <summary>An extra value read as a flag: absent or empty is False.</summary>
+    Protected Function getAdicionalBooleano(clave As String) As Boolean
+        Dim valor = getAdicional(clave)
+        Return Not "".Equals(valor) AndAlso CBool(valor)
+    End Function
+
     Public ReadOnly Property esPrecargadaSistema As Boolean
         Get
-            Dim valor = getAdicional("precargada_sistema")
-            Return Not "".Equals(valor) AndAlso CBool(valor)
+            Return getAdicionalBooleano("precargada_sistema")
         End Get
     End Property
 

@@ -29,8 +29,7 @@ Public Class motivo
     ''' <summary>Whether the dialogue text pops up when the reason is chosen (extra column emerge_dialogo).</summary>
     Public ReadOnly Property emergeDialodo As Boolean
         Get
-            Dim valor = getAdicional("emerge_dialogo")
-            Return Not "".Equals(valor) AndAlso CBool(valor)
+            Return getAdicionalBooleano("emerge_dialogo")
         End Get
     End Property
 
