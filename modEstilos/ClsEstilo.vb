@@ -5,11 +5,13 @@ Public Class ClsEstilo
     Public Shared Sub AplicarEstilo(frm As Form, sesion As ClsVariablesSesion)
         frm.Font = New Font("Microsoft Sans Serif", 8.25!)
         frm.BackColor = Color.WhiteSmoke
+        Dim mono = Type.GetType("Mono.Runtime") IsNot Nothing
         ' A grid laid out in the designer shows only its own columns.
         For Each dgv In Todos(frm).OfType(Of DataGridView)
             dgv.AutoGenerateColumns = dgv.Columns.Count = 0
-            If Type.GetType("Mono.Runtime") IsNot Nothing Then GrillasMono.Preparar(dgv)
+            If mono Then GrillasMono.Preparar(dgv)
         Next
+        If mono Then ControlesMono.Preparar(Todos(frm))
     End Sub
 
     Private Shared Function Todos(c As Control) As IEnumerable(Of Control)

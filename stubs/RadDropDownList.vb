@@ -146,10 +146,11 @@ Namespace Telerik.WinControls.UI
         ''' <summary>Selects the highlighted suggestion in the control and closes the list.</summary>
         Private Sub Elegir()
             If lista.SelectedIndex >= 0 Then
-                Dim i = indices(lista.SelectedIndex)
-                Owner.Owner.SelectedIndex = i
-                ' Mono's combo box drops the index once it has handled the typed Enter: select it again after that.
-                Owner.Owner.BeginInvoke(New MethodInvoker(Sub() Owner.Owner.SelectedIndex = i))
+                Owner.Owner.SelectedIndex = indices(lista.SelectedIndex)
+                ' Mono's combo box drops the index once it has handled the typed Enter, though the box still shows
+                ' the item: select again after that the item shown, which is another when the form has bound the
+                ' control to another list meanwhile (so an index kept from the old list would be wrong).
+                Owner.Owner.BeginInvoke(New MethodInvoker(Sub() Owner.Owner.SelectedIndex = Owner.Owner.FindStringExact(Owner.Owner.Text)))
             End If
             Ocultar()
             Owner.Owner.Focus()

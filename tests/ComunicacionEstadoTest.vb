@@ -24,6 +24,8 @@ Public Class ComunicacionEstadoTest
             Dim fila = Filas(frm).Single(Function(c) c.nombre = nombre)
             Assert.Equal("DE PRUEBA", fila.descripcion)
 
+            ' The search box takes typing: it is as wide as the designer made it.
+            Assert.Equal(300, frm.txtNombreBus.TextBox.Width)
             frm.txtNombreBus.Text = nombre.ToLower
             frm.btnBuscar.PerformClick()
             Assert.Equal(nombre, Filas(frm).Single.nombre)
