@@ -3,8 +3,9 @@ Imports modEntities
 ''' <summary>The program's look, applied in one place to every form.</summary>
 Public Class ClsEstilo
     Public Shared Sub AplicarEstilo(frm As Form, sesion As ClsVariablesSesion)
-        frm.Font = New Font("Microsoft Sans Serif", 8.25!)
-        frm.BackColor = Color.WhiteSmoke
+        ' A form keeps the font and colour its designer gave it.
+        If frm.Font.Equals(Control.DefaultFont) Then frm.Font = New Font("Microsoft Sans Serif", 8.25!)
+        If frm.BackColor = Control.DefaultBackColor Then frm.BackColor = Color.WhiteSmoke
         Dim mono = Type.GetType("Mono.Runtime") IsNot Nothing
         ' A grid laid out in the designer shows only its own columns.
         For Each dgv In Todos(frm).OfType(Of DataGridView)
