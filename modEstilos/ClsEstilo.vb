@@ -7,12 +7,13 @@ Public Class ClsEstilo
         If frm.Font.Equals(Control.DefaultFont) Then frm.Font = New Font("Microsoft Sans Serif", 8.25!)
         If frm.BackColor = Control.DefaultBackColor Then frm.BackColor = Color.WhiteSmoke
         Dim mono = Type.GetType("Mono.Runtime") IsNot Nothing
+        Dim controles = Todos(frm).ToList
         ' A grid laid out in the designer shows only its own columns.
-        For Each dgv In Todos(frm).OfType(Of DataGridView)
+        For Each dgv In controles.OfType(Of DataGridView)
             dgv.AutoGenerateColumns = dgv.Columns.Count = 0
             If mono Then GrillasMono.Preparar(dgv)
         Next
-        If mono Then ControlesMono.Preparar(Todos(frm))
+        If mono Then ControlesMono.Preparar(controles)
     End Sub
 
     Private Shared Function Todos(c As Control) As IEnumerable(Of Control)

@@ -12,8 +12,7 @@ Friend Class ControlesMono
         For Each h In controles.OfType(Of ToolStrip).SelectMany(Function(ts) ts.Items.OfType(Of ToolStripControlHost))
             h.Control.MinimumSize = New Size(CType(GetType(ToolStripItem).GetField("explicit_size", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(h), Size).Width, 0)
         Next
-        For Each cbx In controles.OfType(Of ComboBox)
-            Dim c = cbx
+        For Each c In controles.OfType(Of ComboBox)
             AddHandler c.SelectionChangeCommitted, Sub() If c.Text = "" AndAlso c.SelectedIndex >= 0 Then c.Text = c.GetItemText(c.SelectedItem)
             If c.DrawMode = DrawMode.Normal Then c.ItemHeight = Math.Max(c.ItemHeight, c.Font.Height + 2)
         Next
