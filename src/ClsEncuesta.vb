@@ -189,9 +189,10 @@ Public Class ClsEncuesta
     Sub PersistirEncuestaPregunta(ByVal grilla As DataGridView, ByVal estado As String)
         For Each myRow As DataGridViewRow In grilla.SelectedRows
             If estado = "N" Then
-                ' Only the ids are set here, so the link is inserted only if its EstadoFila is
-                ' already N.
+                ' The link is marked N here, so a link deleted by an earlier call is inserted
+                ' again instead of deleted twice.
                 With EncuestaPregunta
+                    .EstadoFila = "N"c
                     .Encuesta = Encuesta
                     .Pregunta = DirectCast(myRow.DataBoundItem, pregunta)
                     .encuesta_id = .Encuesta.id

@@ -204,7 +204,7 @@ Public Class FrmEncuesta
                 btnBuscar_Click(sender, e)
                 cerrarTodo(True)
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub

@@ -297,8 +297,9 @@ Public Class FrmMotivo
 
         HabilitarEdicion(False)
 
-        ' Restore the group from the selected node's own motivo, discarding the edited value.
-        Dim m As String = CType(tvMotivo.SelectedNode.Tag, motivo).grupo
+        ' Restore the group from the selected node's own motivo, discarding the edited value. With
+        ' no node selected there is no group.
+        Dim m As String = If(tvMotivo.SelectedNode Is Nothing, "", CType(tvMotivo.SelectedNode.Tag, motivo).grupo)
 
         If String.IsNullOrWhiteSpace(m) Then
             cbxGrupo.SelectedValue = "0"

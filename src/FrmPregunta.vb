@@ -173,8 +173,8 @@ Public Class FrmPregunta
             ' The grid is bound to BindingPregunta, so its Position follows the selected row.
             ' DirectCast throws if the list holds anything but pregunta objects.
             cls.Pregunta = DirectCast(BindingPregunta(BindingPregunta.Position), pregunta)
-            ' NUDnumeroP accepts 1 to 100 (designer minimum 1, default maximum 100), so assigning
-            ' an id outside that range throws.
+            ' NUDnumeroP accepts 1 to Integer.MaxValue (designer minimum and maximum), so every id
+            ' fits.
             NUDnumeroP.Value = CDec(cls.Pregunta.id)
             txtPregunta.Text = cls.Pregunta.pregunta
             chkObsrvacion.Checked = cls.Pregunta.observacion

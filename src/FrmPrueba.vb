@@ -15,10 +15,13 @@ Public Class FrmPrueba
     Private colEditando As Integer = -1
     Private Sub dgvCategorias_SelectionChanged(sender As Object, e As EventArgs) Handles dgvCategorias.SelectionChanged
         ' A lock is active when filaEditando is above -1; any move to another row snaps back to
-        ' the locked cell and reopens its editor.
+        ' the locked cell and reopens its editor, once the grid has finished changing its current
+        ' cell (setting it from inside this event would be a reentrant change).
         If dgvCategorias.CurrentRow IsNot Nothing AndAlso filaEditando > -1 AndAlso filaEditando <> dgvCategorias.CurrentRow.Index Then
-            dgvCategorias.CurrentCell = dgvCategorias.Rows(filaEditando).Cells(colEditando)
-            dgvCategorias.BeginEdit(False)
+            BeginInvoke(Sub()
+                            dgvCategorias.CurrentCell = dgvCategorias.Rows(filaEditando).Cells(colEditando)
+                            dgvCategorias.BeginEdit(False)
+                        End Sub)
         End If
     End Sub
     ''' <summary>

@@ -59,7 +59,7 @@ Public Class FrmTarea
         ' Llamada necesaria para el diseñador.
         InitializeComponent()
         Cls.Tarea.Entidad = Entidad
-        Cls.Tarea.Entidad.id = Entidad.id
+        Cls.Tarea.entidad_id = Entidad.id
         guardar = grabar
     End Sub
 
@@ -287,6 +287,9 @@ Public Class FrmTarea
                                 TTF.tarea_finalizacion_id = ClsEnumerados.Instancia.Tarea_Finalizaciones.Where(Function(tf) tf.descripcion = "CON DESCUENTO" And tf.tarea_categoria_id = Cls.Tarea.Tarea_categoria.tarea_categoria_padre_id).ToList.First.id
                             End If
 
+                            ' A finalization left unsaved by an earlier attempt (answered No, or
+                            ' rolled back) is replaced, not saved twice.
+                            .lst_TareaTareaFinalizacion.RemoveAll(Function(f) f.EstadoFila = "N"c)
                             .lst_TareaTareaFinalizacion.Add(TTF.Clone)
                         End If
 
@@ -307,13 +310,6 @@ Public Class FrmTarea
                         .usuario_id_registro = ClsVariablesSesion.Instancia.Usuario.id
                     End If
 
-                    ' This is called before IniciarTrn opens the save transaction.
-                    If parametro.GetValor("AGREGAR COMUNICACION LINEA DEFECTO", "0", "Agregar por defecto un diálogo (comunicacion_linea) a la tarea.") = "1" Then
-                        Cls.PersistirComunicacion()
-                        Cls.AgregarComoDialogo(False, 0)
-                        .Comunicacion_linea.lst_Tarea.Add(Me.Cls.Tarea)
-                    End If
-
                 End With
 
                 res = False
@@ -324,6 +320,13 @@ Public Class FrmTarea
                     Try
                         Cls.IniciarTrn()
 
+                        ' The default dialog is written in the save transaction, before the task
+                        ' that takes its line id.
+                        If parametro.GetValor("AGREGAR COMUNICACION LINEA DEFECTO", "0", "Agregar por defecto un diálogo (comunicacion_linea) a la tarea.") = "1" Then
+                            Cls.PersistirComunicacion()
+                            Cls.AgregarComoDialogo(False, 0)
+                            Cls.Tarea.Comunicacion_linea.lst_Tarea.Add(Me.Cls.Tarea)
+                        End If
                         If Cls.PersistirTarea() Then
                             If chkDialogo.Visible AndAlso chkDialogo.Checked Then
                                 ' This runs after the task is persisted. From here on,

@@ -49,8 +49,13 @@ Public Class EncuestaTest
     <Fact>
     Public Sub PreguntaNuevaModificarBajaYBuscar()
         Dim texto = Unico("PREGUNTA")
+        Dim alta = Unico("ALTA")
+        Escalar("INSERT INTO pregunta (id, pregunta, tipo) SELECT MAX(id) + 101, @p0, 'COMENTARIO' FROM pregunta", alta)
         Using frm As New FrmPregunta(ClsVariablesSesion.Instancia)
             frm.Show()
+            frm.txtBuscar.Text = alta
+            frm.btnBuscar.PerformClick()
+            Assert.Equal(CDec(Filas(Of pregunta)(frm.dgvPregunta).Single.id), frm.NUDnumeroP.Value)
             frm.btnNuevo.PerformClick()
             frm.txtPregunta.Text = texto
             frm.cbxTipo.SelectedIndex = 1
@@ -119,6 +124,14 @@ Public Class EncuestaTest
             frm.dtpFin.Value = Date.Today
             frm.btnGuardar.PerformClick()
             Assert.NotEqual("", frm.ErrorProvider1.GetError(frm.dtpInicio))
+            Assert.True(frm.btnGuardar.Enabled)
+
+            frm.dtpInicio.Value = Date.Today
+            frm.txtNombre.Text = New String("X"c, 101)
+            Dim mensajes As New List(Of String)
+            Leer(mensajes)
+            frm.btnGuardar.PerformClick()
+            Assert.Contains("nombre", mensajes.Single)
             Assert.True(frm.btnGuardar.Enabled)
         End Using
         Assert.DoesNotContain(encuesta.FillList(Conn), Function(e) e.nombre = nombre)
@@ -238,6 +251,11 @@ Public Class EncuestaTest
             dgv.SelectAll()
             cls.PersistirEncuestaPregunta(dgv, "D")
             Assert.Empty(encuesta_pregunta.FillListByEncuesta(enc.id, Conn))
+            dgv.DataSource = New List(Of pregunta) From {p1}
+            dgv.SelectAll()
+            cls.PersistirEncuestaPregunta(dgv, "N")
+            Assert.Equal(p1.id, encuesta_pregunta.FillListByEncuesta(enc.id, Conn).Single.pregunta_id)
+            Escalar("DELETE FROM encuesta_pregunta WHERE encuesta_id = @p0", enc.id)
         End Using
 
         Dim cep As New ClsEncuesta_Pregunta

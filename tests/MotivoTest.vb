@@ -27,6 +27,10 @@ Public Class MotivoTest
         Using frm As New FrmMotivo(ClsVariablesSesion.Instancia)
             frm.Show()
             Assert.Equal(150, frm.txtDialogo.MaxLength)
+            frm.tvMotivo.SelectedNode = Nothing
+            frm.TSBAgregar.PerformClick()
+            frm.TSBCancelar.PerformClick()
+            Assert.True(frm.TSBAgregar.Enabled)
             Elegir(frm, Function(m) m.id = 2)
             Assert.True(frm.cbxGrupo.Visible)
             frm.TSBAgregar.PerformClick()

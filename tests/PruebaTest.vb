@@ -19,6 +19,7 @@ Public Class PruebaTest
             dgv.BeginEdit(False)
             Assert.Equal("Selección Bloqueada", frm.lblBloqueado.Text)
             dgv.CurrentCell = dgv.Rows(1).Cells(0)
+            Application.DoEvents()
             Assert.Equal(0, dgv.CurrentRow.Index)
 
             frm.btnDesbloquear.PerformClick()

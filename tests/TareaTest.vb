@@ -21,6 +21,10 @@ Public Class TareaTest
         Dim cat = NuevaCategoria(Unico("VISITA"))
         Dim contacto As New entidad With {.apellido = Unico("CONTACTO"), .nombre = "ANA", .telefonos = "4444-5555"}
         contacto.Insert(Sesion.getConn, Nothing)
+        Using frm As New FrmTarea(contacto)
+            frm.Show()
+            Assert.Equal(contacto.ApeyNom, frm.lblNyAEntidad.Text)
+        End Using
         Dim descripcion = Unico("LLAMAR")
         Using frm As New FrmTarea(True)
             frm.Show()
@@ -75,16 +79,25 @@ Public Class TareaTest
         ClsEnumerados.Instancia.Tarea_Finalizaciones = Nothing
         Dim t = NuevaTarea(Sesion.Usuario.id, cat.id, "FINALIZADA")
         t = Leer(t.id)
-        Using frm As New FrmTarea(Sesion, t)
-            frm.Show()
-            Assert.True(frm.cbxUsuarioResponsable.Enabled)
-            Assert.Equal({otra.id, descuento.id}, frm.cbxFinalizacion.Items.Cast(Of tarea_finalizacion).Select(Function(f) f.id))
-            frm.chkDescuento.Checked = True
-            frm.txtObservaciones.Text = "segunda nota"
-            Responder(DialogResult.OK)
-            frm.btnGrabar.PerformClick()
-        End Using
+        FijarParametro("MODIFICAR RESPONSABLE TAREA FINALIZADA", "1")
+        Try
+            Using frm As New FrmTarea(Sesion, t)
+                frm.Show()
+                Assert.True(frm.cbxUsuarioResponsable.Enabled)
+                Assert.Equal({otra.id, descuento.id}, frm.cbxFinalizacion.Items.Cast(Of tarea_finalizacion).Select(Function(f) f.id))
+                frm.chkDescuento.Checked = True
+                frm.txtObservaciones.Text = "segunda nota"
+                Responder(DialogResult.No)
+                frm.btnGrabar.PerformClick()
+                Responder(DialogResult.Yes)
+                Responder(DialogResult.OK)
+                frm.btnGrabar.PerformClick()
+            End Using
+        Finally
+            FijarParametro("MODIFICAR RESPONSABLE TAREA FINALIZADA", "0")
+        End Try
         Assert.Equal(descuento.id, CInt(Escalar("SELECT tarea_finalizacion_id FROM tarea_tarea_finalizacion WHERE tarea_id = @p0", t.id)))
+        Assert.Equal(1, CInt(Escalar("SELECT COUNT(*) FROM tarea_tarea_finalizacion WHERE tarea_id = @p0", t.id)))
         Assert.Equal("primera nota segunda nota" & vbCrLf, Leer(t.id).observaciones)
     End Sub
 
@@ -110,19 +123,23 @@ Public Class TareaTest
             Assert.True(Math.Abs((leida.fecha_hora_fin - Now).TotalMinutes) < 2)
 
             FijarParametro("AGREGAR COMUNICACION LINEA DEFECTO", "1")
-            Dim descripcion = Unico("CON LINEA")
-            Using frm As New FrmTarea(True)
-                frm.Show()
-                frm.txtDescripcion.Text = descripcion
-                frm.cbxUsuarioResponsable.SelectedValue = otro.id
-                frm.cbxTareaCat.SelectedValue = cat.id
-                Responder(DialogResult.OK)
-                frm.btnGrabar.PerformClick()
-            End Using
+            ' The same task saved, then only edited (grabar False): the second one writes nothing.
+            Dim descripcion = Unico("CON LINEA"), sinGrabar = Unico("SIN GRABAR")
+            For Each texto In {descripcion, sinGrabar}
+                Using frm As New FrmTarea(texto = descripcion)
+                    frm.Show()
+                    frm.txtDescripcion.Text = texto
+                    frm.cbxUsuarioResponsable.SelectedValue = otro.id
+                    frm.cbxTareaCat.SelectedValue = cat.id
+                    Responder(DialogResult.OK)
+                    frm.btnGrabar.PerformClick()
+                End Using
+            Next
             Dim nueva = TareaPorDescripcion(descripcion)
             Assert.Equal(otro.id, nueva.usuario_id_responsable)
             Assert.Equal(motivo.getMotivoId("TAREA INICIADA", 0, ""), nueva.Comunicacion_linea.motivo_id)
             Assert.Equal(ClsEnumerados.Instancia.lst_ComunicacionEstado.Find(Function(e) e.nombre = "INICIADA").id, nueva.Comunicacion_linea.Comunicacion.comunicacion_estado_id)
+            Assert.Null(Escalar("SELECT id FROM comunicacion_linea WHERE observaciones = @p0", sinGrabar))
         Finally
             FijarParametro("MODIFICAR RESPONSABLE TAREA FINALIZADA", "0")
             FijarParametro("AGREGAR COMUNICACION LINEA DEFECTO", "0")
