@@ -243,10 +243,10 @@ Public Class ClsEncuesta
             Encu = lstEncuesta.Where(Function(e) e.fin = CDate("1900-01-01") Or e.fin > ClsMain.FechaHoy).ToList
 
         End If
-        ' When a name is given, the result is taken from the full list, so the end-date filter
-        ' above no longer applies. The name match is case-sensitive.
+        ' When a name is given, it narrows the end-date filter above. The name match is
+        ' case-sensitive.
         If nombre.Length > 0 Then
-            Encu = lstEncuesta.Where(Function(en) en.nombre.Contains(nombre)).ToList
+            Encu = Encu.Where(Function(en) en.nombre.Contains(nombre)).ToList
         End If
         Return Encu
     End Function
@@ -264,7 +264,7 @@ Public Class ClsEncuesta
 
         If nombre.Length > 0 Then
 
-            Encu = lstEncuesta.Where(Function(e) e.nombre.Contains(nombre)).ToList
+            Encu = Encu.Where(Function(e) e.nombre.Contains(nombre)).ToList
         End If
         Return Encu
     End Function

@@ -75,6 +75,10 @@ Public Class Form2
             lblDescripcion.Text = ""
 
         End If
+        ' The old questions' controls are disposed, not only removed, so their handles are released.
+        For Each viejo In Panel1.Controls.Cast(Of Control).ToList
+            viejo.Dispose()
+        Next
         Panel1.Controls.Clear()
         Dim encuestaSel As encuesta
         Dim espacio As Integer

@@ -82,10 +82,11 @@ Public Class FrmComunicacionCategoria
 
     Private Sub btnGuardar_Click(sender As Object, e As EventArgs) Handles btnGuardar.Click
 
-        ' Undoes the lock that btnEditar_Click puts on preloaded categories, so these fields are
-        ' validated and editable again for the next record.
-        txtCategoria.Enabled = True
-        cbxPertenece.Enabled = True
+        ' Keeps the lock that btnEditar_Click puts on preloaded categories, also when the save
+        ' fails; other categories' fields are enabled, so they are validated. Cancel, which a
+        ' successful save runs, undoes the lock for the next record.
+        txtCategoria.Enabled = Not cls.Comunicacion_categoria.esPrecargadaSistema
+        cbxPertenece.Enabled = Not cls.Comunicacion_categoria.esPrecargadaSistema
 
         ' Saves started from btnEliminar ignore a failed validation. `And` does not short-circuit,
         ' so ValidateChildren still runs and shows its error icons.

@@ -186,12 +186,14 @@ Public Class FrmGenerarEncuesta
         Dim frm As New FrmEncuesta(ClsVariablesSesion.Instancia)
         ' The dialog is modal, so the lists reload only after it closes and pick up its changes.
         frm.ShowDialog()
+        frm.Dispose()
         BuscarEncuestas()
     End Sub
 
     Private Sub lnkAltaPregunta_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkAdminPreguntas.LinkClicked
         Dim frm As New FrmPregunta(ClsVariablesSesion.Instancia)
         frm.ShowDialog()
+        frm.Dispose()
         BuscarPreguntas()
     End Sub
 #End Region

@@ -333,7 +333,7 @@ Public Class FrmGestionSobres
         If parteIzq.Length <> 4 Then
             parteIzq = (CerosAIzq(parteIzq, 4, 0, True))
         End If
-        If parteDer.Length <> 4 Then
+        If parteDer.Length <> 8 Then
             parteDer = (CerosAIzq(parteDer, 8, 0, True))
         End If
         ' The result is non-empty only when the parts end up 4 and 8 characters long. Any other

@@ -93,12 +93,13 @@ Public Class FrmPregunta
                     .baja = chkBaja.Checked
                 End With
 
-                ' Errors are only shown, not rethrown. The list reloads and browse mode returns
-                ' even when saving fails, so the unsaved edit is dropped.
+                ' Errors are only shown, not rethrown. When saving fails the form stays in edit
+                ' mode with the typed values.
                 cls.PersistirPregunta()
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
 
             'Recargo todo el dgvPregunta

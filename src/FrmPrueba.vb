@@ -59,8 +59,10 @@ Public Class FrmPrueba
 
         If dgvCategorias.CurrentRow IsNot Nothing AndAlso dgvCategorias.CurrentCell.ColumnIndex = colEditable.Index Then
             ' Assigning the WithEvents field moves the PreviewKeyDown handler to this editor; for
-            ' other columns celda keeps its previous value.
+            ' other columns, which reuse the same editor, the handler is detached.
             celda = TryCast(e.Control, DataGridViewTextBoxEditingControl)
+        Else
+            celda = Nothing
         End If
 
     End Sub

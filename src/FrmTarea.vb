@@ -393,6 +393,7 @@ Public Class FrmTarea
 
         End If
 
+        dlg.Dispose()
         dlg = Nothing
 
     End Sub

@@ -92,8 +92,9 @@ Public Class FrmTareaCategoria
                 MessageBox.Show("Se produjo un error " & ex.Message, "ATENCION", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
-        ' The tree is re-enabled even when validation fails or the save throws.
-        trvTareaCat.Enabled = True
+        ' The tree is re-enabled unless the edit panel is still open, after a failed validation or
+        ' save, so a node click cannot replace the category being edited.
+        trvTareaCat.Enabled = Not Panel2.Enabled
     End Sub
 
     Private Sub trvTareaCat_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trvTareaCat.AfterSelect

@@ -287,7 +287,7 @@ Public Class EncuestaTest
         Assert.Equal({"SIN FIN", "MAÑANA"}, cls.FindEncuesta("", False).Select(Function(e) e.nombre))
         Assert.Equal({"HOY", "AYER"}, cls.FindEncuesta("", True).Select(Function(e) e.nombre))
         Assert.Equal({"SIN FIN", "MAÑANA"}, cls.FindEncuesta("").Select(Function(e) e.nombre))
-        Assert.Equal({"AYER"}, cls.FindEncuesta("AY", False).Select(Function(e) e.nombre))
+        Assert.Empty(cls.FindEncuesta("AY", False))
     End Sub
 
     <Fact>
