@@ -107,7 +107,7 @@ CREATE TABLE IF NOT EXISTS encuesta_respuesta (
   fechahora DATETIME NULL
 );
 
--- Tasks (issue 5): tasks, their categories and finalizations, communications and their lines,
+-- Tasks: tasks, their categories and finalizations, communications and their lines,
 -- the users of each branch and the program's parameters.
 CREATE TABLE IF NOT EXISTS tarea_categoria (
   id INT AUTO_INCREMENT PRIMARY KEY,
@@ -180,7 +180,7 @@ CREATE TABLE IF NOT EXISTS parametro (
   grupo VARCHAR(45) NOT NULL DEFAULT ''
 );
 
--- Task lists (issue 6): pre-invoices of dialogue lines and their change log, professions, branch colours.
+-- Task lists: pre-invoices of dialogue lines and their change log, professions, branch colours.
 CREATE TABLE IF NOT EXISTS prefactura (
   id INT AUTO_INCREMENT PRIMARY KEY,
   comunicacion_linea_id INT NOT NULL DEFAULT 0
