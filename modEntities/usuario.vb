@@ -24,11 +24,6 @@ Public Class usuario
         End Get
     End Property
 
-    ''' <summary>A user seen as an entity keeps the user's id, as the task lists filter by it.</summary>
-    Public Shared Widening Operator CType(u As usuario) As entidad
-        Return New entidad With {.id = u.id, .apellido = u.Entidad.apellido, .nombre = u.Entidad.nombre, .telefonos = u.Entidad.telefonos}
-    End Operator
-
     Private _lst_UsuarioRol As List(Of usuario_rol)
     ''' <summary>The user's roles; set to Nothing, they load anew.</summary>
     Public Property lst_UsuarioRol As List(Of usuario_rol)

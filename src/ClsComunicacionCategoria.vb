@@ -77,23 +77,21 @@ Public Class ClsComunicacionCategoria
 
     Private Sub PersistirComunicacionCategoriaRoles(ByRef ct As comunicacion_cat)
         For Each RolAsignado In ct.lstComunicacionCategoriaRol
-            Dim c As comunicacion_cat_rol = RolAsignado
-
             'Completar la clave foránea
-            If c.comunicacion_cat_id = 0 Then
+            If RolAsignado.comunicacion_cat_id = 0 Then
                 ' Only unset links (id 0) get this category's id; links that already carry an id
                 ' keep it.
-                c.comunicacion_cat_id = ct.id
+                RolAsignado.comunicacion_cat_id = ct.id
             End If
 
             'Persistiendo
-            Select Case c.EstadoFila
+            Select Case RolAsignado.EstadoFila
                 Case "N"c
-                    c.Insert(getConn, gettrn)
+                    RolAsignado.Insert(getConn, gettrn)
                 Case "U"c
-                    c.Update(getConn, gettrn)
+                    RolAsignado.Update(getConn, gettrn)
                 Case "D"c
-                    c.Delete(getConn, gettrn)
+                    RolAsignado.Delete(getConn, gettrn)
             End Select
         Next
     End Sub

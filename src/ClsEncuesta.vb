@@ -235,7 +235,7 @@ Public Class ClsEncuesta
     ''' on or before today are returned; otherwise the rest are returned.
     ''' </summary>
     Public Function FindEncuesta(ByVal nombre As String, chec As Boolean) As List(Of encuesta)
-        Dim Encu As New List(Of encuesta)
+        Dim Encu As List(Of encuesta)
         If chec Then
             Encu = lstEncuesta.Where(Function(e) e.fin <> CDate("1900-01-01") And e.fin <= ClsMain.FechaHoy).ToList
 
@@ -255,7 +255,7 @@ Public Class ClsEncuesta
     ''' otherwise surveys that have not ended. Reading Encuesta creates an empty one if none is set.
     ''' </summary>
     Public Function FindEncuesta(ByVal nombre As String) As List(Of encuesta)
-        Dim Encu As New List(Of encuesta)
+        Dim Encu As List(Of encuesta)
         If Encuesta.fin > ClsMain.FechaHoy Then
             Encu = lstEncuesta.Where(Function(e) e.fin <> CDate("1900-01-01") And e.fin <= ClsMain.FechaHoy).ToList
         Else
@@ -303,8 +303,6 @@ Public Class ClsEncuestaRespuesta
     Public Property lstEncuestaRespuesta As List(Of encuesta_respuesta)
         Get
             If _lstEncuestaRespuesta Is Nothing Then
-                _lstEncuestaRespuesta = New List(Of encuesta_respuesta)
-                ' The list allocated just above is replaced by the loaded one.
                 _lstEncuestaRespuesta = encuesta_respuesta.FillList(ClsVariablesSesion.Instancia.getConn)
             End If
             Return _lstEncuestaRespuesta

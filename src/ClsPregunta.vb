@@ -19,7 +19,6 @@ Public Class ClsPregunta
         Get
             ' Loaded once, on first read, through the session connection.
             If _lstPregunta Is Nothing Then
-                _lstPregunta = New List(Of pregunta)
                 _lstPregunta = pregunta.FillList(ClsVariablesSesion.Instancia.getConn)
             End If
             Return _lstPregunta

@@ -304,7 +304,7 @@ Public Class ClsTarea
     End Sub
 
     Private Sub crearHijos(nodoPadre As TreeNode)
-        Dim Nodo As New TreeNode
+        Dim Nodo As TreeNode
         ' The "> 0" condition keeps root categories out of any child list.
         For Each categoria As tarea_categoria In (From objeto As tarea_categoria In ClsEnumerados.Instancia.lst_TareaCategoria Where objeto.tarea_categoria_padre_id = DirectCast(nodoPadre.Tag, tarea_categoria).id And objeto.tarea_categoria_padre_id > 0 Select objeto).ToList
             Nodo = nodoPadre.Nodes.Add(categoria.descripcion)
@@ -391,8 +391,7 @@ Public Class ClsTarea
     ''' before anything is written. This does not commit.
     ''' </summary>
     Public Sub AgregarComoDialogo(Optional ByVal dialogo As Boolean = True, Optional ByVal motivoId As Integer = 0)
-        Dim objComunicacion As New comunicacion
-        objComunicacion = Tarea.Comunicacion_linea.Comunicacion
+        Dim objComunicacion As comunicacion = Tarea.Comunicacion_linea.Comunicacion
         Dim cmlinea As New comunicacion_linea
 
         If Not dialogo Then
@@ -455,8 +454,7 @@ Public Class ClsTarea
     ''' first or the line gets id 0.
     ''' </summary>
     Public Sub PersistirComunicacion()
-        Dim objComunicacion As New comunicacion
-        objComunicacion = Tarea.Comunicacion_linea.Comunicacion
+        Dim objComunicacion As comunicacion = Tarea.Comunicacion_linea.Comunicacion
 
         With objComunicacion
             If .id = 0 Then
@@ -544,7 +542,6 @@ Public Class ClsTarea
 
     End Sub
     Public Function BuscarTareasEnCurso(usuarioRespId As Integer) As List(Of tarea)
-        Dim lista As New List(Of tarea)
         Return modEntities.tarea.FillListByEnCursoUsuario(usuarioRespId, ClsVariablesSesion.Instancia.getConn)
     End Function
 End Class

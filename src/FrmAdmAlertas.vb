@@ -101,7 +101,7 @@ Public Class FrmAdmAlertas
 	''' </summary>
 	Private Shared Sub CargarListasSucursales(idSucursales As List(Of Integer), ByRef sucursales As List(Of sucursal))
 		sucursales.Add(New sucursal With {.nombre = "TODAS", .id = 0})
-		sucursales.AddRange(ClsEnumerados.Instancia.lst_Sucursal.Where(Function(x) idSucursales.Contains(x.id)).Select(Function(x) x).ToList)
+		sucursales.AddRange(ClsEnumerados.Instancia.lst_Sucursal.Where(Function(x) idSucursales.Contains(x.id)).ToList)
 	End Sub
 
 	''' <summary>

@@ -39,7 +39,7 @@ Public Class FrmAdmTareas
         ClsEstilo.AplicarEstilo(Me, ClsVariablesSesion.Instancia)
         btnBuscar.Image = My.Resources.Resources.actualizar
         dgvTareas.AutoGenerateColumns = False
-        Me.Text = "TAREAS DE " & CType(ClsVariablesSesion.Instancia.Usuario, entidad).ApeyNom.ToUpper
+        Me.Text = "TAREAS DE " & ClsVariablesSesion.Instancia.Usuario.ApeyNom.ToUpper
         '*Recupero los colores normales de la grilla
         colFore = dgvTareas.DefaultCellStyle.ForeColor
         colSelFore = dgvTareas.DefaultCellStyle.SelectionForeColor
@@ -154,8 +154,8 @@ Public Class FrmAdmTareas
                 Cls.CargarTareas(EstaVisitado(lklIniciada), EstaVisitado(lklProcesando),
                              EstaVisitado(lklConflicto), EstaVisitado(lklFinalizada),
                              ucFechaAmigable.FechaDesde, ucFechaAmigable.FechaHasta,
-                             If(rbtRegistradas.Checked, CType(ClsVariablesSesion.Instancia.Usuario, entidad).id, 0),
-                             If(rbtAsignadas.Checked, CType(ClsVariablesSesion.Instancia.Usuario, entidad).id, 0),
+                             If(rbtRegistradas.Checked, ClsVariablesSesion.Instancia.Usuario.id, 0),
+                             If(rbtAsignadas.Checked, ClsVariablesSesion.Instancia.Usuario.id, 0),
                              CInt(cbxTareaCategoria.SelectedValue))
 
 
@@ -239,7 +239,7 @@ Public Class FrmAdmTareas
     Private Sub dgvTareas_CellMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgvTareas.CellMouseDoubleClick
         If dgvTareas.CurrentRow IsNot Nothing Then
             ' Only the responsible user can edit. Double-clicking anyone else's task does nothing.
-            If dgvTareas.CurrentRow.DataBoundItem.usuario_id_responsable = CType(ClsVariablesSesion.Instancia.Usuario, entidad).id Then
+            If dgvTareas.CurrentRow.DataBoundItem.usuario_id_responsable = ClsVariablesSesion.Instancia.Usuario.id Then
                 Cls.Tarea = CType(dgvTareas.CurrentRow.DataBoundItem, tarea)
                 Dim modificado As New FrmTarea(ClsVariablesSesion.Instancia, Cls.Tarea, True)
                 If modificado.ShowDialog = Windows.Forms.DialogResult.OK Then

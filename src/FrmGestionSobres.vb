@@ -30,7 +30,6 @@ Public Class FrmGestionSobres
     Private Sub FrmGestionSobres_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ClsEstilo.AplicarEstilo(Me, ClsVariablesSesion.Instancia)
         Cls = New ClsSeguimientoSobre
-        fuentePorDefecto = New DataGridViewCellStyle
         ' This keeps the grid's own style object, whose Font restores rows that are not rejected.
         fuentePorDefecto = dgvSobre.DefaultCellStyle
         'permiso del usuario
@@ -210,9 +209,8 @@ Public Class FrmGestionSobres
     Private Sub EntregarDocumentos()
         Cls.IniciarTrn()
         Try
-            Dim documento As New mesa_entrada_linea
+            Dim documento As mesa_entrada_linea
             For Each row As DataGridViewRow In dgvDocumento.SelectedRows
-                documento = New mesa_entrada_linea
                 documento = DirectCast(row.DataBoundItem, mesa_entrada_linea)
                 ' Rows without a destination user are skipped without notice. The movement is
                 ' recorded under the destination user, not the current one.
@@ -229,9 +227,8 @@ Public Class FrmGestionSobres
     Private Sub RecepcionDeDocumentos()
         Cls.IniciarTrn()
         Try
-            Dim documento As New mesa_entrada_linea
+            Dim documento As mesa_entrada_linea
             For Each row As DataGridViewRow In dgvDocumento.SelectedRows
-                documento = New mesa_entrada_linea
                 documento = DirectCast(row.DataBoundItem, mesa_entrada_linea)
                 If documento.usuario_destino_id > 0 Then
                     ' ENTREGADO is recorded under the destination user. Lines with no destination
@@ -251,7 +248,7 @@ Public Class FrmGestionSobres
         Try
             ' This acts on every document of the selected envelope, as its message says.
             For Each documento In sobreSel.lst_MesaEntradaLinea
-                Dim seguimiento As New mesa_entrada_seguimiento
+                Dim seguimiento As mesa_entrada_seguimiento
                 ' Undo does not delete anything. It stamps the last movement with the undoing user
                 ' and time and saves it, so the movement history keeps the annulled row.
                 seguimiento = documento.vUltimoSeguimiento
@@ -286,7 +283,7 @@ Public Class FrmGestionSobres
         Try
             ' This acts on the selected document only, as its message says.
             For Each documento In {documentoSel}
-                Dim seguimiento As New mesa_entrada_seguimiento
+                Dim seguimiento As mesa_entrada_seguimiento
                 seguimiento = documento.vUltimoSeguimiento
                 seguimiento.vAnulacionUsuarioIdAdic = ClsVariablesSesion.Instancia.Usuario.id
                 seguimiento.vFechaAnulacionAdic = ClsVariablesSesion.Instancia.FechaHora
@@ -301,9 +298,8 @@ Public Class FrmGestionSobres
     Private Sub RechazarDocumentos()
         Cls.IniciarTrn()
         Try
-            Dim documento As New mesa_entrada_linea
+            Dim documento As mesa_entrada_linea
             For Each row As DataGridViewRow In dgvDocumento.SelectedRows
-                documento = New mesa_entrada_linea
                 documento = DirectCast(row.DataBoundItem, mesa_entrada_linea)
                 ' This records the movement under the current user. No destination check is made
                 ' here, and the menu rules decide when it is offered.
@@ -338,8 +334,7 @@ Public Class FrmGestionSobres
         End If
         ' The result is non-empty only when the parts end up 4 and 8 characters long. Any other
         ' length gives "", which Filtrar treats as no filter.
-        Dim nroComprobante = If(parteIzq.Length = 4 AndAlso parteDer.Length = 8, parteIzq & "-" & parteDer, "")
-        Return nroComprobante
+        Return If(parteIzq.Length = 4 AndAlso parteDer.Length = 8, parteIzq & "-" & parteDer, "")
     End Function
 
 
@@ -400,16 +395,15 @@ Public Class FrmGestionSobres
             ctrl.Enabled = False
             ctrl.ToolTipText = ""
         Next
-        Dim mSobreSel As mesa_entrada = sobreSel
 
         If dgvSobre.CurrentRow IsNot Nothing AndAlso
             dgvSobre.CurrentRow.DataBoundItem IsNot Nothing AndAlso
-            mSobreSel.id > 0 Then
+            sobreSel.id > 0 Then
             btnImprimir.Enabled = True
             btnImprimirConDetalle.Enabled = True
-            btnRecibirSobre.Enabled = mSobreSel.vSePuedeRecibir
+            btnRecibirSobre.Enabled = sobreSel.vSePuedeRecibir
             btnVolverAEstadoAnteriorSobre.Enabled = True
-            btnAnular.Enabled = mSobreSel.vPuedeAnularse
+            btnAnular.Enabled = sobreSel.vPuedeAnularse
             If Not btnAnular.Enabled Then
                 btnAnular.ToolTipText = "El documento a sufrido movimientos luego de su creación, por este motivo no puede eliminarse."
             End If

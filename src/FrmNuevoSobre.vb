@@ -183,7 +183,6 @@ Public Class FrmNuevoSobre
             ' The guide number is the session branch id and that branch's next number, joined by
             ' "-". The number is read before IniciarTrn is called.
             .nro_guia = FuncUtiles.CerosAIzq(ClsVariablesSesion.Instancia.Sucursal.id, 4, 0, True) & "-" & FuncUtiles.CerosAIzq(mesa_entrada.getProximoNro(ClsVariablesSesion.Instancia.Sucursal.id), 8, "0", True)
-            .lst_MesaEntradaLinea = New List(Of mesa_entrada_linea)
             ' This is the same list the grid shows, so user assignments and observations made on
             ' screen are saved with the header.
             .lst_MesaEntradaLinea = lstMesaEntradaLinea
@@ -284,7 +283,7 @@ Public Class FrmNuevoSobre
         Dim dlg1 As New DlgProveedor
         ocultarTbxRemitente()
         ' Cancelling the dialog also clears any earlier sender, not only the new choice.
-        If CType(dlg1, Form).ShowDialog() = DialogResult.OK AndAlso dlg1.Tag IsNot Nothing Then
+        If dlg1.ShowDialog() = DialogResult.OK AndAlso dlg1.Tag IsNot Nothing Then
             remitente = dlg1.Tag
             lblRemitente.Text = "Proveedor: " & CType(remitente, proveedor).fnombre
         Else
@@ -296,7 +295,7 @@ Public Class FrmNuevoSobre
     Private Sub btnRemitenteCliente_Click(sender As Object, e As EventArgs) Handles btnRemitenteCliente.Click
         Dim DlgClientes As New DlgCliente
         ocultarTbxRemitente()
-        If CType(DlgClientes, Form).ShowDialog() = DialogResult.OK AndAlso DlgClientes.Tag IsNot Nothing Then
+        If DlgClientes.ShowDialog() = DialogResult.OK AndAlso DlgClientes.Tag IsNot Nothing Then
             remitente = DlgClientes.Tag
             lblRemitente.Text = "Cliente: " & CType(remitente, cliente).ApeyNom & vbCrLf &
                                 "DNI: " & CType(remitente, cliente).nro_documento
@@ -330,7 +329,7 @@ Public Class FrmNuevoSobre
         End If
         ocultarTbxDestinatario()
         ' Unlike the supplier and client pickers, Tag is not checked for Nothing here.
-        If CType(dlg1, Form).ShowDialog() = DialogResult.OK Then
+        If dlg1.ShowDialog() = DialogResult.OK Then
             destinatario = dlg1.Tag
             lblDestinatario.Text = "Sucursal: " & CType(destinatario, sucursal).nro & " - " & CType(destinatario, sucursal).nombre
         Else
@@ -342,7 +341,7 @@ Public Class FrmNuevoSobre
     Private Sub btnDestinatarioProveedor_Click(sender As Object, e As EventArgs) Handles btnDestinatarioProveedor.Click
         Dim dlg1 As New DlgProveedor
         ocultarTbxDestinatario()
-        If CType(dlg1, Form).ShowDialog() = DialogResult.OK AndAlso dlg1.Tag IsNot Nothing Then
+        If dlg1.ShowDialog() = DialogResult.OK AndAlso dlg1.Tag IsNot Nothing Then
             destinatario = dlg1.Tag
             lblDestinatario.Text = "Proveedor: " & CType(destinatario, proveedor).razon_social
         Else
@@ -355,7 +354,7 @@ Public Class FrmNuevoSobre
         Dim dlg1 As New DlgCliente
         ocultarTbxDestinatario()
 
-        If CType(dlg1, Form).ShowDialog() = DialogResult.OK AndAlso dlg1.Tag IsNot Nothing Then
+        If dlg1.ShowDialog() = DialogResult.OK AndAlso dlg1.Tag IsNot Nothing Then
             destinatario = dlg1.Tag
             lblDestinatario.Text = "Cliente: " & CType(destinatario, cliente).ApeyNom & vbCrLf &
                                 "DNI: " & CType(destinatario, cliente).nro_documento
@@ -377,7 +376,7 @@ Public Class FrmNuevoSobre
 
     Private Sub btnBuscarComprobante_Click(sender As Object, e As EventArgs) Handles btnBuscarComprobante.Click
         Dim dlg As New DlgComprobante(True, True, lstTipoComprobante)
-        If CType(dlg, Form).ShowDialog = DialogResult.OK Then
+        If dlg.ShowDialog = DialogResult.OK Then
             ' Each picked voucher becomes one line with both quantities set to 1. Only proceso_id
             ' is filled, and Proceso is left Nothing.
             For Each item In CType(dlg.Tag, List(Of ComprobanteAux))
@@ -404,7 +403,7 @@ Public Class FrmNuevoSobre
         ' mesa_entrada_linea, so the text fits the column.
         Dim dlg As New FrmIngresarObservacion("Observación", "Ingresar Observación:", mesaEntradaLineaSel.observaciones, dbTABLAS.get_lstColumnas("mesa_entrada_linea").Find(Function(x) x.COLUMN_NAME.Equals("observaciones")).CHARACTER_MAXIMUM_LENGTH)
         ClsEstilo.AplicarEstilo(dlg, ClsVariablesSesion.Instancia)
-        If CType(dlg, Form).ShowDialog = DialogResult.OK Then
+        If dlg.ShowDialog = DialogResult.OK Then
             mesaEntradaLineaSel.observaciones = dlg.Tag
             ' Only the edited row is refreshed.
             bgs.ResetCurrentItem()
@@ -415,7 +414,7 @@ Public Class FrmNuevoSobre
     ''' </summary>
     Private Sub btnAgregarOrigenLinea_Click(sender As Object, e As EventArgs) Handles btnAgregarOrigenLinea.Click
         Dim dlg As New DlgUsuarios(ClsVariablesSesion.Instancia)
-        If CType(dlg, Form).ShowDialog = DialogResult.OK Then
+        If dlg.ShowDialog = DialogResult.OK Then
             For Each item As DataGridViewRow In dgv.SelectedRows
                 CType(item.DataBoundItem, mesa_entrada_linea).Usuario = dlg.Tag
                 CType(item.DataBoundItem, mesa_entrada_linea).usuario_id = CType(dlg.Tag, usuario).id
@@ -433,7 +432,7 @@ Public Class FrmNuevoSobre
     ''' </summary>
     Private Sub btnAgregarDestinoLinea_Click(sender As Object, e As EventArgs) Handles btnAgregarDestinoLinea.Click
         Dim dlg As New DlgUsuarios(ClsVariablesSesion.Instancia)
-        If CType(dlg, Form).ShowDialog = DialogResult.OK Then
+        If dlg.ShowDialog = DialogResult.OK Then
             For Each item As DataGridViewRow In dgv.SelectedRows
                 CType(item.DataBoundItem, mesa_entrada_linea).UsuarioDestino = dlg.Tag
                 CType(item.DataBoundItem, mesa_entrada_linea).usuario_destino_id = CType(dlg.Tag, usuario).id
@@ -451,7 +450,7 @@ Public Class FrmNuevoSobre
         ' mercaderia.
         Dim dlg As New FrmIngresarObservacion("Observación", "Ingresar Observación:", "", 600)
         ClsEstilo.AplicarEstilo(dlg, ClsVariablesSesion.Instancia)
-        If CType(dlg, Form).ShowDialog = DialogResult.OK Then
+        If dlg.ShowDialog = DialogResult.OK Then
             Dim compAux As ComprobanteAux = New ComprobanteAux
             Dim ml As mesa_entrada_linea = New mesa_entrada_linea
             compAux.comprobante = CStr(dlg.Tag)
@@ -478,7 +477,7 @@ Public Class FrmNuevoSobre
                 Dim dlg As New DlgSucursal(False, lstSucursales)
                 ' Cancelling the branch dialog still sends, with 0.
                 If sender.Name = btnEnviarA.Name Then
-                    If CType(dlg, Form).ShowDialog() = DialogResult.OK Then
+                    If dlg.ShowDialog() = DialogResult.OK Then
                         EnviarSobre(CType(dlg.Tag, sucursal).id)
                     Else
                         EnviarSobre(0)
@@ -494,7 +493,7 @@ Public Class FrmNuevoSobre
                 rpt.CargarDatos(Cls.MesaEntrada, False)
                 dlgr.ReportViewer1.Report = rpt
                 dlgr.ReportViewer1.RefreshReport()
-                CType(dlgr, Form).ShowDialog()
+                dlgr.ShowDialog()
                 Me.DialogResult = DialogResult.OK
             Catch ex As Exception
                 ' The form closes on both success and failure. DialogResult tells the caller which

@@ -176,7 +176,7 @@ Public Class FrmPregunta
             cls.Pregunta = DirectCast(BindingPregunta(BindingPregunta.Position), pregunta)
             ' NUDnumeroP accepts 1 to Integer.MaxValue (designer minimum and maximum), so every id
             ' fits.
-            NUDnumeroP.Value = CDec(cls.Pregunta.id)
+            NUDnumeroP.Value = cls.Pregunta.id
             txtPregunta.Text = cls.Pregunta.pregunta
             chkObsrvacion.Checked = cls.Pregunta.observacion
             chkBaja.Checked = cls.Pregunta.baja

@@ -88,7 +88,7 @@ Public Class FrmTarea
         ' description edit checkbox.
         If Cls.Tarea.id > 0 Then
 
-            If CInt(ClsVariablesSesion.Instancia.Usuario.id) = Cls.Tarea.usuario_id_responsable Then
+            If ClsVariablesSesion.Instancia.Usuario.id = Cls.Tarea.usuario_id_responsable Then
                 Hablitar(True)
             Else
                 Hablitar(False)
