@@ -130,7 +130,7 @@ Public Class FrmComunicacionCategoria
         With cbxRol
             .AutoCompleteMode = AutoCompleteMode.Suggest
             .DropDownListElement.AutoCompleteSuggest = New CustomAutoCompleteSuggestHelper(cbxRol.DropDownListElement)
-            .DropDownListElement.AutoCompleteSuggest.SuggestMode = 1 'custom Starts With
+            .DropDownListElement.AutoCompleteSuggest.SuggestMode = Telerik.WinControls.UI.SuggestMode.Contains 'custom Starts With
         End With
         Call FuncUtiles.cbxAjustaAnchoLista(cbxRol)
     End Sub

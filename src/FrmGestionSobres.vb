@@ -67,9 +67,8 @@ Public Class FrmGestionSobres
         AddHandler cbxTipos.SelectedValueChanged, AddressOf cbxTipos_SelectedValueChanged
 
         Dim lstCbxEstados As List(Of String) = New List(Of String)
-        ' This must equal TIPO_TODOS, because Filtrar compares the state against that constant to
-        ' skip the state filter.
-        lstCbxEstados.Add("TODOS")
+        ' Filtrar compares the state against TIPO_TODOS to skip the state filter.
+        lstCbxEstados.Add(TIPO_TODOS)
         lstCbxEstados.Add(mesa_entrada_seguimiento.ESTADO_CREADO)
         lstCbxEstados.Add(mesa_entrada_seguimiento.ESTADO_ENVIADO)
         lstCbxEstados.Add(mesa_entrada_seguimiento.ESTADO_RECIBIDO)
