@@ -231,12 +231,12 @@ Public Class ClsEncuesta
     End Sub
 
     ''' <summary>
-    ''' A fin of 1900-01-01 counts as not ended. When chec is True, surveys whose fin is set and is
+    ''' A fin of 1900-01-01 counts as not ended. When VerBaja is True, surveys whose fin is set and is
     ''' on or before today are returned; otherwise the rest are returned.
     ''' </summary>
-    Public Function FindEncuesta(ByVal nombre As String, chec As Boolean) As List(Of encuesta)
+    Public Function FindEncuesta(ByVal nombre As String, VerBaja As Boolean) As List(Of encuesta)
         Dim Encu As List(Of encuesta)
-        If chec Then
+        If VerBaja Then
             Encu = lstEncuesta.Where(Function(e) e.fin <> CDate("1900-01-01") And e.fin <= ClsMain.FechaHoy).ToList
 
         Else

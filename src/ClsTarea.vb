@@ -237,13 +237,13 @@ Public Class ClsTarea
             .DataSource = lst_usuario
         End With
     End Sub
-    Public Sub CargarFechaTarea(ByVal str As String, ByRef clientes As List(Of cliente), ByVal diasantes As Integer)
+    Public Sub CargarFechaTarea(ByVal celebracion As String, ByRef clientes As List(Of cliente), ByVal diasantes As Integer)
         For Each cliente As cliente In clientes
-            Select Case str
+            Select Case celebracion
                 Case "CUMPLEAÑOS"
                     ' The days are subtracted before the year is fixed, so the comparison uses
                     ' the shifted date. With diasantes 5, a 2 January date becomes 28
-                    ' December. Any other str value leaves fecha_salutacion unchanged.
+                    ' December. Any other celebracion value leaves fecha_salutacion unchanged.
                     cliente.fecha_salutacion = cliente.fecha_nacimiento.AddDays(-diasantes)
                     FijarAñoSalutacion(cliente)
                 Case "ANIVERSARIOS"
@@ -262,20 +262,20 @@ Public Class ClsTarea
     ''' year. A 29 February moved into a non-leap year becomes 28 February. A Sunday is then
     ''' pushed to Monday.
     ''' </summary>
-    Private Sub FijarAñoSalutacion(ByRef o As cliente)
-        If o.fecha_salutacion.Month > Now.Month Then
-            o.fecha_salutacion = o.fecha_salutacion.AddYears(Now.Year - o.fecha_salutacion.Year)
-        ElseIf o.fecha_salutacion.Month = Now.Month Then
-            If o.fecha_salutacion.Day >= Now.Day Then
-                o.fecha_salutacion = o.fecha_salutacion.AddYears(Now.Year - o.fecha_salutacion.Year)
+    Private Sub FijarAñoSalutacion(ByRef cliente As cliente)
+        If cliente.fecha_salutacion.Month > Now.Month Then
+            cliente.fecha_salutacion = cliente.fecha_salutacion.AddYears(Now.Year - cliente.fecha_salutacion.Year)
+        ElseIf cliente.fecha_salutacion.Month = Now.Month Then
+            If cliente.fecha_salutacion.Day >= Now.Day Then
+                cliente.fecha_salutacion = cliente.fecha_salutacion.AddYears(Now.Year - cliente.fecha_salutacion.Year)
             Else
-                o.fecha_salutacion = o.fecha_salutacion.AddYears(Now.Year - o.fecha_salutacion.Year + 1)
+                cliente.fecha_salutacion = cliente.fecha_salutacion.AddYears(Now.Year - cliente.fecha_salutacion.Year + 1)
             End If
         Else
-            o.fecha_salutacion = o.fecha_salutacion.AddYears(Now.Year - o.fecha_salutacion.Year + 1)
+            cliente.fecha_salutacion = cliente.fecha_salutacion.AddYears(Now.Year - cliente.fecha_salutacion.Year + 1)
         End If
-        If o.fecha_salutacion.DayOfWeek = DayOfWeek.Sunday Then
-            o.fecha_salutacion = o.fecha_salutacion.AddDays(1)
+        If cliente.fecha_salutacion.DayOfWeek = DayOfWeek.Sunday Then
+            cliente.fecha_salutacion = cliente.fecha_salutacion.AddDays(1)
         End If
     End Sub
     ''' <summary>

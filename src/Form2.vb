@@ -8,14 +8,14 @@ Imports modEstilos.ClsEstilo
 Public Class Form2
     Private Cls As New ClsEncuesta  'clase para acceder a clase  base.que tiene 1:m
     Private cls1 As New ClsPregunta 'clase para acceder a clase  base.que tiene 1:m
-    Private cls2 As New ClsEncuestaRespuesta 'clase para acceder a clase  base.que tiene 1:m
+    Private clsRespuesta As New ClsEncuestaRespuesta 'clase para acceder a clase  base.que tiene 1:m
     Dim cls3 As New ClsEncuesta_Pregunta
     Dim bindingEncuestas As New BindingSource
     Dim enlaceencupreg As New BindingSource
     Dim enlacepregunta As New BindingSource
     Dim nroPregunta As Integer
     Private Lba, lba1 As Label
-    Private Txt, Txt1 As TextBox
+    Private Txt, TxtObservacion As TextBox
     Private NUMERO As NumericUpDown
     Private eval As ComboBox
     Private chxObser, chxObser1 As CheckBox
@@ -108,7 +108,7 @@ Public Class Form2
                     .Enabled = False 'Importante, pues comenzamos con el panel deshabilitado.
                 End With
 
-                cls2.EncuestaRespuesta.pregunta_id = r.pregunta_id ' guarda el id de la pregunta para usar despues
+                clsRespuesta.EncuestaRespuesta.pregunta_id = r.pregunta_id ' guarda el id de la pregunta para usar despues
 
 
                 Panel1.Controls.Add(Lba)
@@ -127,7 +127,7 @@ Public Class Form2
                     .Enabled = False ' control deshabilitado
                 End With
 
-                cls2.EncuestaRespuesta.pregunta_id = r.pregunta_id ' guarda el id de la pregunta para usar despues
+                clsRespuesta.EncuestaRespuesta.pregunta_id = r.pregunta_id ' guarda el id de la pregunta para usar despues
 
                 espacio = espacio + 40 'asigna una separacion entre cada pregunta
 
@@ -172,8 +172,8 @@ Public Class Form2
                         End With
                         Panel1.Controls.Add(lba1) 'agregamos la etiqueta al panel
                         'creamos el txtbox para colocar la observacion
-                        Txt1 = New TextBox
-                        With Txt1
+                        TxtObservacion = New TextBox
+                        With TxtObservacion
                             ' btnGuardar_Click finds remarks by "txtObservacion" plus both ids, so
                             ' this name must match that lookup.
                             .Name = "txtObservacion" & r.encuesta_id & r.pregunta_id 'dar nombre al control
@@ -183,7 +183,7 @@ Public Class Form2
                             .Enabled = False 'bloqueamos el control
                         End With
 
-                        Panel1.Controls.Add(Txt1) ' agregamos el control al panel
+                        Panel1.Controls.Add(TxtObservacion) ' agregamos el control al panel
                     End If
                 End If
 
@@ -221,15 +221,15 @@ Public Class Form2
                         End With
                         Panel1.Controls.Add(lba1) 'agregamos la etiqueta al panel
 
-                        Txt1 = New TextBox ' creamos el txtbox de la observacion
-                        With Txt1
+                        TxtObservacion = New TextBox ' creamos el txtbox de la observacion
+                        With TxtObservacion
                             .Name = "txtObservacion" & r.encuesta_id & r.pregunta_id ' damos nombre al control
                             .Tag = r.Pregunta ' asignamos informacion al textbox
                             .Location = New Point(190, 35 + espacio) 'localizamos el textbox
                             .Size = New Size(350, 13) 'dimencionamos el textbox
                             .Enabled = False 'bloqueamos el textbox
                         End With
-                        Panel1.Controls.Add(Txt1) ' agrgamos el textbox al panel
+                        Panel1.Controls.Add(TxtObservacion) ' agrgamos el textbox al panel
                     End If
                 End If
 

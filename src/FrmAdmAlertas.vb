@@ -183,7 +183,7 @@ Public Class FrmAdmAlertas
 		Next
 	End Sub
 
-	Private Sub dgvTareas_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles dgvAlertas.DataBindingComplete
+	Private Sub dgvAlertas_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles dgvAlertas.DataBindingComplete
 		Dim fechaHora As DateTime = ClsMain.FechaHora
 		For Each r As DataGridViewRow In dgvAlertas.Rows
 			r.DefaultCellStyle.ForeColor = colFore
@@ -197,12 +197,12 @@ Public Class FrmAdmAlertas
 				r.DefaultCellStyle.BackColor = lblVencidas.BackColor
 			End If
 
-			Dim vFore As Color = CType(r.DataBoundItem, tarea).vSucursal.vColor
+			Dim sucursalColor As Color = CType(r.DataBoundItem, tarea).vSucursal.vColor
 			' An empty Color means the branch has no colour, so the cell falls back to the grid
 			' defaults.
-			If vFore <> Nothing AndAlso vFore <> New Color Then
-				r.Cells(ColSucursal.Index).Style.BackColor = vFore
-				r.Cells(ColSucursal.Index).Style.SelectionBackColor = vFore
+			If sucursalColor <> Nothing AndAlso sucursalColor <> New Color Then
+				r.Cells(ColSucursal.Index).Style.BackColor = sucursalColor
+				r.Cells(ColSucursal.Index).Style.SelectionBackColor = sucursalColor
 			Else
 				r.Cells(ColSucursal.Index).Style.BackColor = colBack
 				r.Cells(ColSucursal.Index).Style.SelectionBackColor = colSelBack
@@ -211,13 +211,13 @@ Public Class FrmAdmAlertas
 		lblCantTareas.Text = $"#{dgvAlertas.Rows.Count()}"
 	End Sub
 
-	Private Sub btnNuevaTarea_Click(sender As Object, e As EventArgs) Handles btnNuevaAlerta.Click
+	Private Sub btnNuevaAlerta_Click(sender As Object, e As EventArgs) Handles btnNuevaAlerta.Click
 		Dim abmTarea As FrmTarea
 		abmTarea = New FrmTarea(True)
 		If abmTarea.ShowDialog() = Windows.Forms.DialogResult.OK Then BuscarTareas()
 	End Sub
 
-	Private Sub dgvTareas_CellMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgvAlertas.CellMouseDoubleClick
+	Private Sub dgvAlertas_CellMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgvAlertas.CellMouseDoubleClick
 		If dgvAlertas.CurrentRow IsNot Nothing Then
 			' Only the responsible user can open a task for editing. For anyone else the
 			' double-click does nothing.

@@ -112,7 +112,7 @@ Public Class FrmComunicacionCategoria
 
             If registro_con_exito Then
                 MessageBox.Show(My.Resources.Resources.EXITO_GUARDAR, "Éxito", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                Call tlscancelar_Click(Nothing, Nothing)
+                Call btnCancelar_Click(Nothing, Nothing)
                 Call btnBuscar_Click(Nothing, Nothing)
             End If
 
@@ -153,7 +153,7 @@ Public Class FrmComunicacionCategoria
         End If
     End Sub
 
-    Private Sub tlseliminar_Click(sender As Object, e As EventArgs) Handles btnEliminar.Click
+    Private Sub btnEliminar_Click(sender As Object, e As EventArgs) Handles btnEliminar.Click
 
         If dgvComCat.CurrentRow Is Nothing OrElse dgvComCat.CurrentRow.Index <= -1 Then Exit Sub
 
@@ -186,7 +186,7 @@ Public Class FrmComunicacionCategoria
         End If
     End Sub
 
-    Private Sub tlscancelar_Click(sender As Object, e As EventArgs) Handles btnCancelar.Click
+    Private Sub btnCancelar_Click(sender As Object, e As EventArgs) Handles btnCancelar.Click
         txtCategoria.Enabled = True
         cbxPertenece.Enabled = True
 
@@ -211,7 +211,7 @@ Public Class FrmComunicacionCategoria
                 End If
             End If
 
-            If e.KeyData = (Keys.Control + Keys.E) Then Call tlseliminar_Click(Nothing, Nothing)
+            If e.KeyData = (Keys.Control + Keys.E) Then Call btnEliminar_Click(Nothing, Nothing)
 
             If e.KeyData = (Keys.Control + Keys.N) Then Call btnNuevo_Click(Nothing, Nothing)
 
@@ -219,7 +219,7 @@ Public Class FrmComunicacionCategoria
                 If Not btnCancelar.Enabled Then
                     MessageBox.Show("primero debe agregar o modificar un registro, presione Ctrl+N para agregar o Ctrl+M para modificar un registro")
                 Else
-                    Call tlscancelar_Click(Nothing, Nothing)
+                    Call btnCancelar_Click(Nothing, Nothing)
                 End If
             End If
 

@@ -228,7 +228,7 @@ Public Class FrmComunicacionEstado
         End If
     End Sub
 
-    Private Sub HabilitarEstadoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles btnHabilitarEstado.Click
+    Private Sub btnHabilitarEstado_Click(sender As Object, e As EventArgs) Handles btnHabilitarEstado.Click
         Cls.Comunicacion_estado.EstadoFila = "U"c
         Cls.Comunicacion_estado.baja = dbCOLUMNS.getDefaultValue(Cls.Comunicacion_estado.baja.GetType)
         btnGuardar_Click(sender, Nothing)

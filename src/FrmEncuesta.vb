@@ -129,7 +129,7 @@ Public Class FrmEncuesta
         End If
     End Sub
 
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmEncuesta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ClsEstilo.AplicarEstilo(Me, ClsVariablesSesion.Instancia)
 
         ' With column generation off, the grid shows only the designer columns, matched through
@@ -209,7 +209,7 @@ Public Class FrmEncuesta
         End If
     End Sub
 
-    Private Sub chxBajas_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxBajas.CheckedChanged
+    Private Sub cbxBajas_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxBajas.CheckedChanged
         ' Toggling Baja reapplies the open/closed filter at once.
         btnBuscar_Click(sender, e)
     End Sub

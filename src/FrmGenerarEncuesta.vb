@@ -182,7 +182,7 @@ Public Class FrmGenerarEncuesta
         End If
     End Sub
 
-    Private Sub lnkAltaEncuesta_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkAdminEncuestas.LinkClicked
+    Private Sub lnkAdminEncuestas_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkAdminEncuestas.LinkClicked
         Dim frm As New FrmEncuesta(ClsVariablesSesion.Instancia)
         ' The dialog is modal, so the lists reload only after it closes and pick up its changes.
         frm.ShowDialog()
@@ -190,7 +190,7 @@ Public Class FrmGenerarEncuesta
         BuscarEncuestas()
     End Sub
 
-    Private Sub lnkAltaPregunta_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkAdminPreguntas.LinkClicked
+    Private Sub lnkAdminPreguntas_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkAdminPreguntas.LinkClicked
         Dim frm As New FrmPregunta(ClsVariablesSesion.Instancia)
         frm.ShowDialog()
         frm.Dispose()

@@ -87,24 +87,24 @@ Public Class FrmMotivo
         Me.cbxCatPadres.ValueMember = "id"
         Me.cbxCatPadres.DisplayMember = "descripcionModif"
 
-        Dim category As motivo
+        Dim motivoVacio As motivo
         Dim list As List(Of motivo) = Nothing
         ' A blank motivo is inserted at index 0 so a reason can be saved with no parent.
         list = Cls.getArbolMotivos(0, "", "")
-        category = (New motivo)
-        category.descripcion = ""
-        list.Insert(0, category)
+        motivoVacio = New motivo
+        motivoVacio.descripcion = ""
+        list.Insert(0, motivoVacio)
 
         cbxCatPadres.DataSource = list
 
         cbxCategoria.ValueMember = "id"
         cbxCategoria.DisplayMember = "DescPertenece"
 
-        Dim GroupList As List(Of comunicacion_cat)
+        Dim categorias As List(Of comunicacion_cat)
         ' Only categories that are not inactive (vDadaDeBaja) are offered.
-        GroupList = ClsEnumerados.Instancia.lst_ComunicacionCat.FindAll(Function(x) x.vDadaDeBaja = False).ToList
+        categorias = ClsEnumerados.Instancia.lst_ComunicacionCat.FindAll(Function(x) x.vDadaDeBaja = False).ToList
 
-        Me.cbxCategoria.DataSource = GroupList
+        Me.cbxCategoria.DataSource = categorias
 
         With cbxGrupo
             .DataSource = Cls.Motivo.vGrupos
@@ -117,7 +117,7 @@ Public Class FrmMotivo
         End With
     End Sub
 
-    Private Sub TrVClienteCategoria_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles tvMotivo.AfterSelect
+    Private Sub tvMotivo_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles tvMotivo.AfterSelect
         Me.pnlMotivo.Enabled = False
 
         If e.Node.Tag IsNot Nothing Then
@@ -158,13 +158,12 @@ Public Class FrmMotivo
 
             lblGrupo.Visible = True
             cbxGrupo.Visible = True
-            Dim G = CType(tvMotivo.SelectedNode.Tag, motivo)
-            Dim g2 = G.grupo
+            Dim grupo = CType(tvMotivo.SelectedNode.Tag, motivo).grupo
 
-            If String.IsNullOrWhiteSpace(g2) Then
+            If String.IsNullOrWhiteSpace(grupo) Then
                 cbxGrupo.SelectedValue = "0"
             Else
-                cbxGrupo.SelectedValue = Cls.Motivo.vGrupos.Find(Function(x) x.valor = g2).id
+                cbxGrupo.SelectedValue = Cls.Motivo.vGrupos.Find(Function(x) x.valor = grupo).id
             End If
         Else
             lblGrupo.Visible = False
@@ -299,12 +298,12 @@ Public Class FrmMotivo
 
         ' Restore the group from the selected node's own motivo, discarding the edited value. With
         ' no node selected there is no group.
-        Dim m As String = If(tvMotivo.SelectedNode Is Nothing, "", CType(tvMotivo.SelectedNode.Tag, motivo).grupo)
+        Dim grupo As String = If(tvMotivo.SelectedNode Is Nothing, "", CType(tvMotivo.SelectedNode.Tag, motivo).grupo)
 
-        If String.IsNullOrWhiteSpace(m) Then
+        If String.IsNullOrWhiteSpace(grupo) Then
             cbxGrupo.SelectedValue = "0"
         Else
-            cbxGrupo.SelectedValue = Cls.Motivo.vGrupos.Find(Function(x) x.valor = m).id
+            cbxGrupo.SelectedValue = Cls.Motivo.vGrupos.Find(Function(x) x.valor = grupo).id
         End If
     End Sub
 

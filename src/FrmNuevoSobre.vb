@@ -70,7 +70,7 @@ Public Class FrmNuevoSobre
             lstTipoComprobante.Add(ComprobanteAux.TipoComprobante.FACTURA)
         End If
 
-        CargarCbxRemintente()
+        CargarCbxRemitente()
         CargarCbxDestinatario()
 
         ' Lines are later added to lstMesaEntradaLinea directly, and ResetBindings is called so
@@ -104,7 +104,7 @@ Public Class FrmNuevoSobre
     ''' Menu items are shown by substring match on the upper-cased parameter. Example: "sucursal,
     ''' otros" shows only Sucursal and Otros.
     ''' </summary>
-    Private Sub CargarCbxRemintente()
+    Private Sub CargarCbxRemitente()
         Dim s As String = entidadesRemitente.ToUpper
         btnRemitenteSucursal.Visible = s.Contains("SUCURSAL")
         btnRemitenteProveedor.Visible = s.Contains("PROVEEDOR")
@@ -280,11 +280,11 @@ Public Class FrmNuevoSobre
         ocultarColumnasDgv()
     End Sub
     Private Sub btnRemitenteProveedor_Click(sender As Object, e As EventArgs) Handles btnRemitenteProveedor.Click
-        Dim dlg1 As New DlgProveedor
+        Dim dlg As New DlgProveedor
         ocultarTbxRemitente()
         ' Cancelling the dialog also clears any earlier sender, not only the new choice.
-        If dlg1.ShowDialog() = DialogResult.OK AndAlso dlg1.Tag IsNot Nothing Then
-            remitente = dlg1.Tag
+        If dlg.ShowDialog() = DialogResult.OK AndAlso dlg.Tag IsNot Nothing Then
+            remitente = dlg.Tag
             lblRemitente.Text = "Proveedor: " & CType(remitente, proveedor).fnombre
         Else
             remitente = Nothing
@@ -319,18 +319,18 @@ Public Class FrmNuevoSobre
     End Sub
 
     Private Sub btnDestinatarioSucursal_Click(sender As Object, e As EventArgs) Handles btnDestinatarioSucursal.Click
-        Dim dlg1 As DlgSucursal
+        Dim dlg As DlgSucursal
         ' With a branch sender, the dialog offers every branch except the session one. Otherwise
         ' it offers only the session branch, which must then be the recipient.
         If remitente IsNot Nothing AndAlso remitente.GetType = GetType(sucursal) Then
-            dlg1 = New DlgSucursal(False, ClsEnumerados.Instancia.lst_Sucursal.FindAll(Function(x) x.id <> ClsVariablesSesion.Instancia.Sucursal.id))
+            dlg = New DlgSucursal(False, ClsEnumerados.Instancia.lst_Sucursal.FindAll(Function(x) x.id <> ClsVariablesSesion.Instancia.Sucursal.id))
         Else
-            dlg1 = New DlgSucursal(False, New List(Of sucursal)(New sucursal() {ClsVariablesSesion.Instancia.Sucursal}))
+            dlg = New DlgSucursal(False, New List(Of sucursal)(New sucursal() {ClsVariablesSesion.Instancia.Sucursal}))
         End If
         ocultarTbxDestinatario()
         ' Unlike the supplier and client pickers, Tag is not checked for Nothing here.
-        If dlg1.ShowDialog() = DialogResult.OK Then
-            destinatario = dlg1.Tag
+        If dlg.ShowDialog() = DialogResult.OK Then
+            destinatario = dlg.Tag
             lblDestinatario.Text = "Sucursal: " & CType(destinatario, sucursal).nro & " - " & CType(destinatario, sucursal).nombre
         Else
             destinatario = Nothing
@@ -339,10 +339,10 @@ Public Class FrmNuevoSobre
         ocultarColumnasDgv()
     End Sub
     Private Sub btnDestinatarioProveedor_Click(sender As Object, e As EventArgs) Handles btnDestinatarioProveedor.Click
-        Dim dlg1 As New DlgProveedor
+        Dim dlg As New DlgProveedor
         ocultarTbxDestinatario()
-        If dlg1.ShowDialog() = DialogResult.OK AndAlso dlg1.Tag IsNot Nothing Then
-            destinatario = dlg1.Tag
+        If dlg.ShowDialog() = DialogResult.OK AndAlso dlg.Tag IsNot Nothing Then
+            destinatario = dlg.Tag
             lblDestinatario.Text = "Proveedor: " & CType(destinatario, proveedor).razon_social
         Else
             destinatario = Nothing
@@ -351,11 +351,11 @@ Public Class FrmNuevoSobre
         ocultarColumnasDgv()
     End Sub
     Private Sub btnDestinatarioCliente_Click(sender As Object, e As EventArgs) Handles btnDestinatarioCliente.Click
-        Dim dlg1 As New DlgCliente
+        Dim dlg As New DlgCliente
         ocultarTbxDestinatario()
 
-        If dlg1.ShowDialog() = DialogResult.OK AndAlso dlg1.Tag IsNot Nothing Then
-            destinatario = dlg1.Tag
+        If dlg.ShowDialog() = DialogResult.OK AndAlso dlg.Tag IsNot Nothing Then
+            destinatario = dlg.Tag
             lblDestinatario.Text = "Cliente: " & CType(destinatario, cliente).ApeyNom & vbCrLf &
                                 "DNI: " & CType(destinatario, cliente).nro_documento
         Else

@@ -47,7 +47,7 @@ Public Class FrmPrueba
     End Sub
 
     Friend WithEvents celda As DataGridViewTextBoxEditingControl
-    Private Sub celda_KeyPress(sender As Object, e As PreviewKeyDownEventArgs) Handles celda.PreviewKeyDown
+    Private Sub celda_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles celda.PreviewKeyDown
         FuncUtiles.PresionoTeclas(New KeyEventArgs(e.KeyData), "a")
     End Sub
 
