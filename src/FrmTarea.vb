@@ -411,7 +411,7 @@ Public Class FrmTarea
         dtpFechaHoraFin.Value = dtpFechaHoraTarea.Value.AddMinutes(30)
     End Sub
 
-    Private Sub dtnFinalizar_Click(sender As Object, e As EventArgs)
+    Private Sub btnFinalizar_Click(sender As Object, e As EventArgs)
         Cls.Tarea.estado = "FINALIZADA"
         cbxEstado.Text = "FINALIZADA"
     End Sub
