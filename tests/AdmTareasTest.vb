@@ -17,13 +17,9 @@ Public Class AdmTareasTest
         Return grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CType(r.DataBoundItem, tarea).id = t.id)
     End Function
 
-    Private Shared Sub Invocar(control As Control, metodo As String, e As EventArgs)
-        control.GetType.GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {e})
-    End Sub
-
     Private Shared Sub DobleClic(grid As DataGridView, t As tarea)
         grid.CurrentCell = Fila(grid, t).Cells(0)
-        Invocar(grid, "OnCellMouseDoubleClick", New DataGridViewCellMouseEventArgs(0, grid.CurrentRow.Index, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
+        Disparar(grid, "OnCellMouseDoubleClick", New DataGridViewCellMouseEventArgs(0, grid.CurrentRow.Index, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
     End Sub
 
     Private Function ConDialogo(t As tarea) As tarea
@@ -71,7 +67,7 @@ Public Class AdmTareasTest
         CType(Privado(frm, "rbtAsignadas"), RadioButton).Checked = True
 
         Dim lkl = CType(Privado(frm, "lklFinalizada"), LinkLabel)
-        Invocar(lkl, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(lkl.Links(0)))
+        Disparar(lkl, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(lkl.Links(0)))
         Dim fechas = CType(Privado(frm, "ucFechaAmigable"), UC_FechaAmigable.UcFechaAmigable)
         fechas.FechaDesde = Today.AddDays(-7)
         fechas.FechaHasta = Today

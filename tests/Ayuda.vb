@@ -52,6 +52,11 @@ Public Module Ayuda
         Return If(p IsNot Nothing, p.GetValue(obj), obj.GetType.GetField(nombre, f).GetValue(obj))
     End Function
 
+    ''' <summary>Raises a control's event as the user's input would (OnKeyDown, OnKeyPress, OnCellContentClick…).</summary>
+    Public Sub Disparar(ctrl As Control, metodo As String, args As EventArgs)
+        ctrl.GetType.GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType}, Nothing).Invoke(ctrl, {args})
+    End Sub
+
     ''' <summary>A name no run has used yet.</summary>
     Public Function Unico(prefijo As String) As String
         Return prefijo & " " & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper

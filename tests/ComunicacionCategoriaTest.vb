@@ -9,11 +9,6 @@ Public Class ComunicacionCategoriaTest
         Iniciar()
     End Sub
 
-    ''' <summary>Raises a control's event as the user's input would (OnKeyDown, OnKeyPress, OnCellContentClick…).</summary>
-    Private Sub Disparar(ctrl As Control, metodo As String, args As EventArgs)
-        ctrl.GetType.GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType}, Nothing).Invoke(ctrl, {args})
-    End Sub
-
     Private Function Filas(dgv As DataGridView) As List(Of Object)
         Return dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.DataBoundItem).ToList
     End Function

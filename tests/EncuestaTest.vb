@@ -43,7 +43,7 @@ Public Class EncuestaTest
     End Function
 
     Private Sub Enlace(lnk As LinkLabel)
-        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lnk, {New LinkLabelLinkClickedEventArgs(lnk.Links(0))})
+        Disparar(lnk, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(lnk.Links(0)))
     End Sub
 
     <Fact>
